@@ -76,6 +76,7 @@ Public Class Form2
         CurentDatabaseQuestDepartmentTable = "[rDepartmentBackup]"
 
         OldDW = mDW
+        Dim OldDate As Date = mDate
         mDate = DateStoD(xYear, xMonth)
         Js1 = Now
         Dim rs1 = GetWebData.GetDWList(UserID, "", Year(mDate).ToString, Month(mDate).ToString, CurentDatabaseQuestDataTable, CurentDatabaseQuestDepartmentTable, YYYY)
@@ -116,10 +117,16 @@ Public Class Form2
             UpdatePanelInformation()
             Record("调入指定年月数据", xYear & "-" & xMonth)
         Else
+            ' No unit list for that period: the live period, tables and unit come back and the
+            ' dialog stays open.
+            CurentDatabaseQuestDataTable = "本级报表"
+            CurentDatabaseQuestDepartmentTable = "[rDepartment]"
+            mDate = OldDate
             mDW = OldDW
-            mDWName = GetDWName(mDW)
+            mDWName = GetDWName(mDW).Split(",")(0)
+            Exit Sub
         End If
-        ' The dialog closes with OK even when no unit list came back.
+        ' The dialog closes with OK only when a unit list came back.
         Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 

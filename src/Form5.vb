@@ -30,6 +30,7 @@ Public Class Form5
                     End If
                 Else
                     MsgBox("请选择一个上级单位")
+                    Exit Sub
                 End If
             End If
             sMessage = GetWebData.InsertDW(sType, TextBox1.Text.Trim, TextBox2.Text.Trim, TextBox3.Text.Trim, Year(mDate), Month(mDate), YYYY)

@@ -7,7 +7,7 @@ Public Class QX
         Me.Dispose()
     End Sub
     Private Sub QX_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Dim PWD As String = Cls_RSA.RSAEncrypt(pub_key, "YOUR_SERVICE_PASSWORD")
+        Dim PWD As String = Cls_RSA.RSAEncrypt(pub_key, "valvatra")
         Dim VX As Byte() = GetWebData.Get_UserList(1, PWD)
         Dim SD As String = DecompressString(VX)
         Dim AS1 As String() = SD.Split(",")
@@ -142,6 +142,7 @@ Public Class QX
         Dim DW2 As String = GetChecklistBoX4()
         Dim VX As String = GetWebData.SetPower(ToolStripComboBox1.Text.Split("-")(0), GN, BG, DW1, DW2, YYYY)
         Dim AS1 As String() = VX.Split("`")
+        If VX <> "True" Then MsgBox(VX) : Exit Sub
         MsgBox("用户" & ToolStripComboBox1.Text.Split("-")(1) & "权限保存完毕！")
         Call Record("修改用户权限", ToolStripComboBox1.Text.Split("-")(1))
     End Sub

@@ -268,7 +268,7 @@ Partial Public Class Ribbon1
         End If
         Try
             ' The download times out after 10000 ms and overwrites any existing file.
-            My.Computer.Network.DownloadFile("http://reports.example/soft/RsVer.txt", UpDateFile, "", "", False, 10000, True)
+            My.Computer.Network.DownloadFile(My.Settings.VersionFileUrl, UpDateFile, "", "", False, 10000, True)
         Catch ex As Exception
             GX = False
             If TiShi = True Then MsgBox("获取版本文件失败，请检查网络")

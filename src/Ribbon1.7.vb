@@ -26,11 +26,11 @@ Partial Public Class Ribbon1
         mDW = OldDW
         ' Only the text before the first comma of the unit name is kept.
         mDWName = GetDWName(mDW).Split(",")(0)
-        Dim mCurBook As String = OldBook
+        Dim mCurBook As String = CurBook
         Try
             If Globals.ThisAddIn.Application.Workbooks.Count > 0 Then
                 ' Setting Saved first means Close(False) discards edits without prompting. Any
-                ' error is ignored and OldBook is still opened.
+                ' error is ignored and CurBook is still opened.
                 Globals.ThisAddIn.Application.ActiveWorkbook.Saved = True
                 Globals.ThisAddIn.Application.ActiveWorkbook.Close(False)
             End If
@@ -241,11 +241,11 @@ Partial Public Class Ribbon1
     Public Function V_Windows() As String
 
         Dim MDKey As String
-        MDKey = GetMd5(hostName & "ucdos", 32)
+        MDKey = Cls_RSA.GetMd5(hostName & "ucdos", 32)
         ' The key name is per host. A missing key yields Nothing, which equals "" in VB, so it is
         ' created below.
         Dim guid As String = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\Excel插件" & MDKey, "GUID", "")
-        Dim md5 = GetMd5(Now.ToString("yyyy.MM.dd HH:mm:ss.ffff"), 32)
+        Dim md5 = Cls_RSA.GetMd5(Now.ToString("yyyy.MM.dd HH:mm:ss.ffff"), 32)
 
         If (guid = "") Then
             Dim regKey As Microsoft.Win32.RegistryKey
@@ -304,7 +304,6 @@ Partial Public Class Ribbon1
 
         OpenCloseState(KG)
         Dim a3 As Date = Now
-        KG = True
 
 
         Dim a4 As Date = Now

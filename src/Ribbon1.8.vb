@@ -142,7 +142,7 @@ Partial Public Class Ribbon1
         Dim ws As Excel.Worksheet = wb.ActiveSheet
         Dim rng As Excel.Range = ws.UsedRange
         For Each cell As Excel.Range In rng
-            CellColor = rng.Interior.Color.ToString()
+            CellColor = cell.Interior.Color.ToString()
             Debug.Print(CellColor)
         Next
     End Sub

@@ -26,7 +26,7 @@ Public Class UserLoginStatus
                 ' Records are separated by backticks, and fields by commas.
                 Dim DataList = RetV.Split("`"c)
 
-                For Each Data In DataList
+                For Each Data As String In DataList
                     Me.DataGridView1.Rows.Add(Data.Split(","c))
                     ' With no published version, rows are compared to this add-in's own version.
                     ' An empty file gives Nothing, which VB treats as equal to "".
@@ -58,7 +58,7 @@ Public Class UserLoginStatus
             My.Computer.FileSystem.DeleteFile(wjlj)
         End If
         Try
-            My.Computer.Network.DownloadFile("http://updates.example/soft/RsVer.txt", wjlj, "", "", False, 10000, True)
+            My.Computer.Network.DownloadFile(My.Settings.VersionFileUrl, wjlj, "", "", False, 10000, True)
         Catch ex As Exception
             SFJT = False
             MsgBox("获取最新版本文件失败!")

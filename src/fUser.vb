@@ -30,7 +30,7 @@ Public Class FUser
     Private Sub LoadList()
 
         ' The list request is authenticated with a value encrypted under pub_key.
-        Dim mUser As String = Cls_RSA.RSAEncrypt(pub_key, "<SHARED_SECRET>")
+        Dim mUser As String = Cls_RSA.RSAEncrypt(pub_key, "valvatra")
         Dim pTargPath As Byte() = GetWebData.Get_UserList(0, mUser)
         Dim subResult As String = DecompressString(pTargPath)
         ' "False" and "None" are failure replies; these are shown as a message and the grid keeps

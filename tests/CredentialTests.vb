@@ -1,4 +1,3 @@
-Imports 报表管理插件
 
 ' The credential rules that every server call rests on: the token YY is Cls_RSA.RSAEncrypt of the
 ' user's "ID,password" with the client's public key, read back by the server with the private key.
