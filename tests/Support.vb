@@ -8,7 +8,7 @@ Public Module Ui
     Private pump As Form
     Private WithEvents answerer As Timer
     Private ReadOnly handled As New HashSet(Of Form)
-    Public ReadOnly Answers As New Queue(Of Action(Of Form))
+    Public ReadOnly Answers As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
     Public ReadOnly Messages As New List(Of String)
     Public Host As ExcelStandIn.Host
 
@@ -45,8 +45,10 @@ Public Module Ui
             Dim isMessage = f.GetType().Name.Contains("MessageBox")
             If isMessage Then Messages.Add(MessageText(f))
             If Environment.GetEnvironmentVariable("RS_TRACE") <> "" Then IO.File.AppendAllText(Environment.GetEnvironmentVariable("RS_TRACE"), f.GetType().Name & ": " & If(isMessage, MessageText(f), f.Text) & vbLf)
-            If Answers.Count > 0 Then
-                Answers.Dequeue()(f)
+            Dim match = Answers.FirstOrDefault(Function(a) a.Key(f))
+            If match.Value IsNot Nothing Then
+                Answers.Remove(match)
+                match.Value.Invoke(f)
             Else
                 f.DialogResult = If(isMessage, DialogResult.Yes, DialogResult.Cancel)
             End If
@@ -60,27 +62,23 @@ Public Module Ui
         Return f.Text
     End Function
 
-    ''' <summary>Queues an answer for the next modal window.</summary>
-    Public Sub Answer(action As Action(Of Form))
-        Answers.Enqueue(action)
+    ''' <summary>Queues an answer for the next modal form of type T.</summary>
+    Public Sub Answer(Of T As Form)(action As Action(Of T))
+        Answers.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Function(f) TypeOf f Is T, Sub(f) action(CType(f, T))))
     End Sub
 
+    ''' <summary>Queues the answer of the next message box.</summary>
     Public Sub Reply(result As DialogResult)
-        Answer(Sub(f) f.DialogResult = result)
+        Answers.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Function(f) f.GetType().Name.Contains("MessageBox"), Sub(f) f.DialogResult = result))
     End Sub
 
-    ''' <summary>Fills named controls of the next form, then clicks the named button.</summary>
-    Public Sub Fill(button As String, ParamArray values() As String)
-        Answer(Sub(f)
-                   For i = 0 To values.Length - 2 Step 2
-                       f.Controls.Find(values(i), True)(0).Text = values(i + 1)
-                   Next
-                   CType(f.Controls.Find(button, True)(0), Button).PerformClick()
-               End Sub)
+    ''' <summary>Queues the answer of the next file dialog: this path, Open or Save.</summary>
+    Public Sub AnswerFile(path As String)
+        Answers.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Function(f) f.GetType().Name = "DialogForm", Sub(f) ChooseFile(f, path)))
     End Sub
 
     ''' <summary>Answers Mono's file dialog: types the path and presses Open or Save.</summary>
-    Public Sub ChooseFile(f As Form, path As String)
+    Private Sub ChooseFile(f As Form, path As String)
         Dim all As New List(Of Control)
         Dim walk As Action(Of Control) = Nothing
         walk = Sub(c)
@@ -129,19 +127,12 @@ Public Module Session
 
     ''' <summary>Queues the answers of a login: FLogin with this user, then the template file if asked.</summary>
     Public Sub AnswerLogin(user As String, password As String, Optional template As String = "template.xlsx")
-        Answer(Sub(f)
-                   Dim login = CType(f, FLogin)
-                   login.ComboBox1.Text = user
-                   login.TextBox1.Text = password
-                   login.Button1.PerformClick()
-               End Sub)
-        Answer(Sub(f)
-                   If TypeOf f Is FLogin Then
-                       f.DialogResult = DialogResult.Cancel
-                       Exit Sub
-                   End If
-                   ChooseFile(f, Data(template))
-               End Sub)
+        Answer(Of FLogin)(Sub(f)
+                              f.ComboBox1.Text = user
+                              f.TextBox1.Text = password
+                              f.Button1.PerformClick()
+                          End Sub)
+        AnswerFile(Data(template))
     End Sub
 
     ''' <summary>Brings the add-in to the logged-in state as 000, starting the host if needed.</summary>
