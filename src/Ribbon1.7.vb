@@ -429,6 +429,7 @@ Partial Public Class Ribbon1
         Else
             Button50.Visible = False
         End If
+        Button56.Visible = CheckUserPower_GN("设置当前报表版本", False)
         Record("登录系统")
         ' The a1 to a11 timestamps exist only for this breakdown, which goes to debug output.
         Dim sb As New System.Text.StringBuilder

@@ -3,6 +3,7 @@ Public Class ThisAddIn
     Private Sub ThisAddIn_Startup() Handles Me.Startup
         ' Until the report system is opened only 开启报表系统 is offered.
         Globals.Ribbons.Ribbon1.OpenCloseState(False)
+        Globals.Ribbons.Ribbon1.AccessOrSqlserverButtonState()
     End Sub
 
     Private Sub ThisAddIn_Shutdown() Handles Me.Shutdown
@@ -20,6 +21,8 @@ Public Class ThisAddIn
         ' The ribbon's cell commands work on this stored selection.
         mSelection = Target
         mSelectionAddress = Target.Address
+        ' 按列查询 takes exactly two Ctrl-selected cells.
+        Globals.Ribbons.Ribbon1.Button20.Enabled = (Target.Count = 2)
     End Sub
 
     Private Sub Application_SheetActivate(ByVal Sh As Object) Handles Application.SheetActivate
