@@ -39,6 +39,8 @@ Public Module Ui
     End Sub
 
     Private Sub answerer_Tick(sender As Object, e As EventArgs) Handles answerer.Tick
+        ' Mono shows a file dialog again in the same window.
+        handled.RemoveWhere(Function(f) Not f.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Modal OrElse Not f.Visible OrElse handled.Contains(f) Then Continue For
             handled.Add(f)
@@ -140,7 +142,10 @@ Public Module Session
         If Host Is Nothing Then
             Run(Sub() Host = ExcelStandIn.Host.Start(GetType(ThisAddIn).Assembly, False))
             ' A test run of its own may point the add-in at another server stand-in.
-            If Environment.GetEnvironmentVariable("RS_URL") <> "" Then GetWebData.Url = Environment.GetEnvironmentVariable("RS_URL")
+            If Environment.GetEnvironmentVariable("RS_URL") <> "" Then
+                GetWebData.Url = Environment.GetEnvironmentVariable("RS_URL")
+                报表管理插件.My.MySettings.Default("VersionFileUrl") = GetWebData.Url.Replace("WebService.asmx", "soft/RsVer.txt")
+            End If
         End If
         If KG AndAlso UserID = "000" AndAlso IsCurBookSilent() Then Exit Sub
         AnswerLogin("000", AdminPassword)
