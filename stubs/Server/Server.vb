@@ -150,7 +150,8 @@ INSERT OR IGNORE INTO Opt VALUES('#RQ',@1);", String.Join(",", Codes), New Date(
                 Dim b = Encoding.UTF8.GetBytes(s)
                 g.Write(b, 0, b.Length)
             End Using
-            Return ms.ToArray()
+            ' .NET writes no bytes at all for an empty text; the client reads no bytes as "False".
+            Return If(s = "", New Byte() {&H1F, &H8B, 8, 0, 0, 0, 0, 0, 0, 3, 3, 0, 0, 0, 0, 0, 0, 0, 0, 0}, ms.ToArray())
         End Using
     End Function
 
