@@ -236,8 +236,6 @@ Module Module2
             CurBook = path
             Dim ns As Microsoft.Office.Interop.Excel.Names = app.ActiveWorkbook.Names
             CurrentSampleTableVersion = ns.Item("BB").RefersToRange.Value2
-            ' 返回当前期间 (Button62) reopens this book.
-            OldBook = path
         Catch ex As Exception
             If flag Then MsgBox("下载的报表样表不能打开：" & ex.Message)
             Try
