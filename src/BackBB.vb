@@ -26,7 +26,7 @@ Public Class BackBB
         For Each dw In UserPower(4).Split(",")
             If dw = "" Then Continue For
             Dim it = ListView1.Items.Add(dw)
-            it.SubItems.Add(IIf(names.ContainsKey(dw), names(dw), ""))
+            it.SubItems.Add(If(names.ContainsKey(dw), names(dw), ""))
             it.SubItems.Add(IIf(GetWebData.IsEscalation(dw, y, m, YYYY) = "True", "已上报", "未上报"))
         Next
     End Sub
