@@ -516,6 +516,7 @@ Partial Public Class Ribbon1
             If ret <> "True" Then
                 MsgBox(ret)
             Else
+                sysAccoutDate = mDate
                 dr = MsgBox("复制上期单位单位名录吗？", vbYesNo)
                 ' MsgBox returns a MsgBoxResult, and its Yes shares the value 6 with
                 ' DialogResult.Yes, so this comparison holds.

@@ -218,6 +218,38 @@ Public Class ArchiveQueryTests
     End Sub
 
     <Fact>
+    Public Sub ReturnToCurrentPeriodAfterANewPeriodGoesToTheNewPeriod()
+        Dim d0 = mDate, dw0 = mDW
+        Dim p = DateStoD(d0.Year + 1, 11)
+        Arrange(p.Year, 10)
+        Arrange(1991, 3, True)
+        Try
+            Safe(Of Form1)(Sub(f)
+                               f.ComboBox1.SelectedItem = p.Year.ToString
+                               f.ComboBox2.SelectedItem = "11"
+                               f.Button1.PerformClick()
+                           End Sub)
+            Click("设置报表期间")
+            Safe(Of Form2)(Sub(f)
+                               f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find("1991.3", True)(0)
+                               f.Button2.PerformClick()
+                           End Sub)
+            Click("档案管理")
+            Click("返回当前期间")
+            Assert.Equal(p.ToString("yyyy年MM月"), Info("QJ"))
+            Run(Sub() Host.App.ActiveWorkbook.Sheets(Sheet).Activate())
+            Click("保存当前")
+            Assert.StartsWith("本级报表 【" & Sheet & "】 保存完毕", Messages.Single())
+        Finally
+            GetWebData.CreatNewDate(d0, YYYY)
+            sysAccoutDate = d0 : OldDW = dw0
+            Click("返回当前期间")
+            Drop(DateStoD(p.Year, 10))
+            Drop(p)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SetInUseVersionTakesTheOpenTemplatesVersionOnYes()
         Dim v0 = GetOption("当前报表版本")
         Try
