@@ -37,8 +37,8 @@ Public Class Form5
             If sMessage <> "True" Then
                 MsgBox(sMessage)
             End If
-            Load_Department()
             Record("增加单位", TextBox2.Text)
+            Load_Department()
         Else
             MsgBox("统一社会信用代码和单位名称不能为空")
         End If

@@ -279,6 +279,24 @@ Public Class AdminTests
     End Sub
 
     <Fact>
+    Public Sub AddUnitIsLoggedWithTheUnitsName()
+        Session.Open()
+        Unit("12", "91C00", "91C总部")
+        GetWebData.DeleteDepartment("91C40", mDate, YYYY)
+        Dim f5 = OpenUnits(), notes As New List(Of String)
+        Run(Sub()
+                Sel(f5, "91C00")
+                f5.TextBox1.Text = "91C40" : f5.TextBox2.Text = "91C记名" : f5.Button1.PerformClick()
+                f5.Button2.PerformClick()
+            End Sub)
+        Drive(Of SysLog)("系统操作日志", Sub(f)
+                                          f.ToolStripComboBox1.SelectedItem = "增加单位"
+                                          notes = Column(f.DataGridView1, 7)
+                                      End Sub)
+        Assert.Equal("91C记名", notes.First())
+    End Sub
+
+    <Fact>
     Public Sub DeleteUnitTakesLeavesOnlyAndAnEmptyGroupWhole()
         Session.Open()
         Unit("12", "91C00", "91C总部")
