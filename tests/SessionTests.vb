@@ -213,6 +213,27 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub LoginStatusMarksTheUserRedWhenANewerVersionIsPublished()
+        Session.Open()
+        Dim file = IO.Path.Combine(Repo, "RsVer.txt"), published = IO.File.ReadAllText(file)
+        Dim version = "", red = False
+        Answer(Of UserLoginStatus)(Sub(f)
+                                       Dim r = f.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(k) CStr(k.Cells(0).Value) = "000")
+                                       version = CStr(r.Cells(3).Value)
+                                       red = r.Cells(3).Style.ForeColor = Drawing.Color.Red
+                                       f.Button2.PerformClick()
+                                   End Sub)
+        Try
+            IO.File.WriteAllText(file, "20991231" & vbCrLf)
+            Click("用户登录状态")
+        Finally
+            IO.File.WriteAllText(file, published)
+        End Try
+        Assert.Equal("20240408[非最新版]", version)
+        Assert.True(red)
+    End Sub
+
+    <Fact>
     Public Sub AboutShowsTheSoftwareVersion()
         Session.Open()
         Dim version = ""

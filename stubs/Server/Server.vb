@@ -37,7 +37,10 @@ Module Program
                 o.EncoderOptions = {New SoapEncoderOptions With {.MessageVersion = Channels.MessageVersion.Soap11}}
                 o.GenerateSoapActionWithoutContractName = True
             End Sub)
-        app.MapGet("/soft/RsVer.txt", New Func(Of String)(Function() "20240408" & vbCrLf))
+        ' The published version: an operator edits RsVer.txt beside the store to publish another.
+        Dim ver = IO.Path.Combine(IO.Path.GetDirectoryName(IO.Path.GetFullPath(Db)), "RsVer.txt")
+        If Not IO.File.Exists(ver) Then IO.File.WriteAllText(ver, "20240408" & vbCrLf)
+        app.MapGet("/soft/RsVer.txt", New Func(Of String)(Function() IO.File.ReadAllText(ver)))
         app.Run()
     End Sub
 End Module
