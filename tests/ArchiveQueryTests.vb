@@ -406,6 +406,8 @@ Public Class ArchiveQueryTests
             Assert.Equal("多数据一单位跨期间查询", Host.App.ActiveSheet.Name)
             Assert.Equal({"91Q甲公司", "B3", "B4"}, {Cell("A1"), Cell("B1"), Cell("C1")})
             Assert.Equal({302.0, 3002.0, 602.0, 6002.0}, {CDbl(Cell("B2")), CDbl(Cell("C2")), CDbl(Cell("B3")), CDbl(Cell("C3"))})
+            ' The server's month text "1991-03-01" becomes a date, shown in the month format.
+            Assert.Equal({"1991年03月", "1991年06月"}, {Host.App.ActiveSheet.Range("A2").Text, Host.App.ActiveSheet.Range("A3").Text})
         Finally
             Leave(dw0)
         End Try

@@ -238,7 +238,7 @@ Namespace Microsoft.Office.Interop.Excel
                 c.Value = Blank.Value
             ElseIf TypeOf value Is String Then
                 Dim s = CStr(value)
-                Dim d As Double
+                Dim d As Double, dt As Date
                 If s = "" Then
                     c.Value = Blank.Value
                 ElseIf s.StartsWith("'") Then
@@ -250,6 +250,8 @@ Namespace Microsoft.Office.Interop.Excel
                     c.FormulaA1 = s.Substring(1)
                 ElseIf Double.TryParse(s, NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.CurrentCulture, d) Then
                     c.Value = d
+                ElseIf Date.TryParseExact(s, {"yyyy-M-d", "yyyy/M/d"}, CultureInfo.InvariantCulture, DateTimeStyles.None, dt) Then
+                    c.Value = dt
                 Else
                     c.Value = s
                 End If
