@@ -96,6 +96,15 @@ Public Class ArchiveQueryTests
                                           End Sub))
     End Sub
 
+    ''' <summary>Queues the answer of 设置报表期间's Form1: the year and month of d.</summary>
+    Private Sub AnswerPeriod(d As Date)
+        Safe(Of Form1)(Sub(f)
+                           f.ComboBox1.SelectedItem = d.Year.ToString
+                           f.ComboBox2.SelectedItem = d.Month.ToString
+                           f.Button1.PerformClick()
+                       End Sub)
+    End Sub
+
     Private Sub Tick(f As SelectPeriod, ParamArray months() As String)
         For Each k In months
             f.TreeView2.Nodes.Find(k, True)(0).Checked = True
@@ -188,22 +197,14 @@ Public Class ArchiveQueryTests
         Dim p = DateStoD(d0.Year + 1, 11)
         Arrange(p.Year, 10)
         Try
-            Safe(Of Form1)(Sub(f)
-                               f.ComboBox1.SelectedItem = p.Year.ToString
-                               f.ComboBox2.SelectedItem = "11"
-                               f.Button1.PerformClick()
-                           End Sub)
+            AnswerPeriod(p)
             Click("设置报表期间")
             Assert.Equal(p.ToString("yyyy-MM-dd"), GetWebData.GetRQ(YYYY))
             Assert.Equal(p.ToString("yyyy年MM月"), Info("QJ"))
             Assert.Equal(p.ToString("yyyy年MM月dd日"), Info("BBQJ"))
             Assert.Equal("91Q集团", Info("DW"))
             ' Back to the period found, with 否 at the copy prompt: no unit.
-            Safe(Of Form1)(Sub(f)
-                               f.ComboBox1.SelectedItem = d0.Year.ToString
-                               f.ComboBox2.SelectedItem = d0.Month.ToString
-                               f.Button1.PerformClick()
-                           End Sub)
+            AnswerPeriod(d0)
             Reply(DialogResult.No)
             Click("设置报表期间")
             Assert.Equal(d0.ToString("yyyy-MM-dd"), GetWebData.GetRQ(YYYY))
@@ -224,11 +225,7 @@ Public Class ArchiveQueryTests
         Arrange(p.Year, 10)
         Arrange(1991, 3, True)
         Try
-            Safe(Of Form1)(Sub(f)
-                               f.ComboBox1.SelectedItem = p.Year.ToString
-                               f.ComboBox2.SelectedItem = "11"
-                               f.Button1.PerformClick()
-                           End Sub)
+            AnswerPeriod(p)
             Click("设置报表期间")
             Safe(Of Form2)(Sub(f)
                                f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find("1991.3", True)(0)
