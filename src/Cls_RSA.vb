@@ -189,19 +189,20 @@ Public Class Cls_RSA
         Dim DataToSign As Byte() = System.Text.Encoding.UTF8.GetBytes(KEY)
 
         '定义RSACryptoServiceProvider        
-        Dim rsa As New System.Security.Cryptography.RSACryptoServiceProvider()
+        Using rsa As New System.Security.Cryptography.RSACryptoServiceProvider()
 
-        '导入私钥        
-        rsa.FromXmlString(System.Text.Encoding.Default.GetString(Convert.FromBase64String(prikey)))
+            '导入私钥        
+            rsa.FromXmlString(System.Text.Encoding.Default.GetString(Convert.FromBase64String(prikey)))
 
-        '对字符串KEY进行Hash运算        
-        Dim K As Object
-        K = "SHA1"
-        Dim SignData As Byte() = rsa.SignData(DataToSign, K)
+            '对字符串KEY进行Hash运算        
+            Dim K As Object
+            K = "SHA1"
+            Dim SignData As Byte() = rsa.SignData(DataToSign, K)
 
-        '对签名值进行Base64编码        
-        Dim Sign As String = System.Convert.ToBase64String(SignData)
-        Return Sign
+            '对签名值进行Base64编码        
+            Dim Sign As String = System.Convert.ToBase64String(SignData)
+            Return Sign
+        End Using
     End Function
 
     ''' <summary>
@@ -209,13 +210,14 @@ Public Class Cls_RSA
     ''' </summary>
     Public Shared Function RSA_Verify(ByVal pubkey As String, ByVal KEY As String, ByVal sign As String) As Boolean
         Dim DataToVerify As Byte() = System.Text.Encoding.UTF8.GetBytes(KEY)
-        Dim rsa As New RSACryptoServiceProvider()
-        rsa.FromXmlString(System.Text.Encoding.Default.GetString(Convert.FromBase64String(pubkey)))
-        Dim K As Object
-        K = "SHA1"
-        Dim SignDate As Byte() = Convert.FromBase64String(sign)
-        Dim result As Boolean = rsa.VerifyData(DataToVerify, K, SignDate)
-        Return result
+        Using rsa As New RSACryptoServiceProvider()
+            rsa.FromXmlString(System.Text.Encoding.Default.GetString(Convert.FromBase64String(pubkey)))
+            Dim K As Object
+            K = "SHA1"
+            Dim SignDate As Byte() = Convert.FromBase64String(sign)
+            Dim result As Boolean = rsa.VerifyData(DataToVerify, K, SignDate)
+            Return result
+        End Using
     End Function
 
     Public Class Create_key_type

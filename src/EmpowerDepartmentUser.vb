@@ -24,7 +24,7 @@ Public Class EmpowerDepartmentUser
             MsgBox(ex.Message)
         End Try
 
-        Dim strkey = Cls_RSA.RSAEncrypt(pub_key, "valvatra")
+        Dim strkey = YYYY
         Dim strPublicDataUserList As Byte() = GetWebData.Get_UserList(0, strkey)
         Dim s2 = DecompressString(strPublicDataUserList)
         ' "False" and "None" are replies that carry no list, so they are shown instead of parsed.

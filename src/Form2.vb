@@ -9,7 +9,7 @@ Public Class Form2
         ' "None" or empty means no archive, and any second element is shown as a message.
         Dim ADatas() As String = GetWebData.Get_PeriodListA(YYYY).Split("`")
         Js2 = Now
-        ' When nothing is returned the existing tree is left as it is, not cleared.
+        ' When nothing is returned the tree is emptied.
         If ADatas(0) <> "None" And ADatas(0) <> "" Then
             TreeView1.Nodes.Clear()
             For Each adata As String In ADatas
@@ -43,6 +43,9 @@ Public Class Form2
             Button3.Enabled = False
             Debug.Print("获取存档数据目录用时：" & (Js2 - Js1).ToString)
         Else
+            TreeView1.Nodes.Clear()
+            Button2.Enabled = False
+            Button3.Enabled = False
             If ADatas.Length > 1 Then
                 MsgBox(ADatas(1))
             End If
@@ -86,9 +89,8 @@ Public Class Form2
         ' Any occurrence of "False" in the reply is treated as an error.
         If DWListStr.IndexOf("False") >= 0 Then
             MsgBox(DWListStr)
-            Exit Sub
         End If
-        If DWListStr <> "None" And DWListStr <> "False" Then
+        If DWListStr <> "None" And DWListStr.IndexOf("False") < 0 Then
             Dim DWList() As String = DWListStr.Split("`")
             ' Only the first record is used; its second field holds "code-name".
             mDW = DWList(0).Split(",")(1).Split("-")(0)  ' 一个用户只对应一个单位
@@ -117,7 +119,7 @@ Public Class Form2
             UpdatePanelInformation()
             Record("调入指定年月数据", xYear & "-" & xMonth)
         Else
-            ' No unit list for that period: the live period, tables and unit come back and the
+            ' An error or no unit list for that period: the live period, tables and unit come back and the
             ' dialog stays open.
             CurentDatabaseQuestDataTable = "本级报表"
             CurentDatabaseQuestDepartmentTable = "[rDepartment]"

@@ -36,6 +36,7 @@ Public Class Form5
             sMessage = GetWebData.InsertDW(sType, TextBox1.Text.Trim, TextBox2.Text.Trim, TextBox3.Text.Trim, Year(mDate), Month(mDate), YYYY)
             If sMessage <> "True" Then
                 MsgBox(sMessage)
+                Exit Sub
             End If
             Record("增加单位", TextBox2.Text)
             Load_Department()
@@ -268,7 +269,7 @@ Public Class Form5
         If sData = "False" Or sData = "None" Then
             Exit Sub
         End If
-        eSheet = CType(Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet, Excel.Worksheet)
+        eSheet = TryCast(Globals.ThisAddIn.Application.ActiveWorkbook?.ActiveSheet, Excel.Worksheet)
         eBook = Globals.ThisAddIn.Application.Workbooks.Add
         eSheet2 = eBook.ActiveSheet
         System.Windows.Forms.Application.DoEvents()

@@ -7,7 +7,7 @@ Public Class QX
         Me.Dispose()
     End Sub
     Private Sub QX_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Dim PWD As String = Cls_RSA.RSAEncrypt(pub_key, "valvatra")
+        Dim PWD As String = YYYY
         Dim VX As Byte() = GetWebData.Get_UserList(1, PWD)
         Dim SD As String = DecompressString(VX)
         Dim AS1 As String() = SD.Split(",")
@@ -41,7 +41,7 @@ Public Class QX
         If GN <> "" Then
             If CheckedListBox1.Items.Count > 0 Then
                 For i As Integer = 0 To CheckedListBox1.Items.Count - 1
-                    If InStr(GN, CheckedListBox1.Items(i).split("-")(0)) > 0 Then
+                    If Array.IndexOf(GN.Split(","), CheckedListBox1.Items(i).split("-")(0)) >= 0 Then
                         CheckedListBox1.SetItemChecked(i, True)
                     Else
                         CheckedListBox1.SetItemChecked(i, False)
@@ -58,7 +58,7 @@ Public Class QX
         If BG <> "" Then
             If CheckedListBox2.Items.Count > 0 Then
                 For i As Integer = 0 To CheckedListBox2.Items.Count - 1
-                    If InStr(BG, CheckedListBox2.Items(i)) > 0 Then
+                    If Array.IndexOf(BG.Split(","), CheckedListBox2.Items(i)) >= 0 Then
                         CheckedListBox2.SetItemChecked(i, True)
                     Else
                         CheckedListBox2.SetItemChecked(i, False)
@@ -197,7 +197,7 @@ Public Class QX
     Private Function AllNodeCheckGet(ByVal Nodes As TreeNodeCollection) As String
         Dim SR As New System.Text.StringBuilder
         For Each node As TreeNode In Nodes
-            If node.Checked Then SR.Append("('" & ToolStripComboBox1.Text.Split("-")(0) & "','" & node.Text.Split("-")(0) & "'),")
+            If node.Checked Then SR.Append("('" & ToolStripComboBox1.Text.Split("-")(0).Replace("'", "''") & "','" & node.Text.Split("-")(0).Replace("'", "''") & "'),")
             If node.Nodes.Count > 0 Then SR.Append(AllNodeCheckGet(node.Nodes))
         Next
         Return SR.ToString
@@ -286,6 +286,8 @@ Public Class QX
             Dim T3 As DateTime = Now
             ShowTip("")
         Catch ex As Exception
+            TreeViewA.EndUpdate()
+            TreeViewB.EndUpdate()
             MsgBox(ex.Message)
         End Try
         Return True
@@ -498,6 +500,7 @@ Public Class QX
                 Js3 = Now
                 Me.DialogResult = DialogResult.OK
             Catch ex As Exception
+                MsgBox(ex.Message)
             End Try
         End If
         VX = GetWebData.ExecDepartmentUserPowerBack(YYYY)
@@ -611,6 +614,7 @@ Public Class QX
                 Js3 = Now
                 Me.DialogResult = DialogResult.OK
             Catch ex As Exception
+                MsgBox(ex.Message)
             End Try
         End If
         VX = GetWebData.ExecGNUserPower(YYYY)
@@ -716,6 +720,7 @@ Public Class QX
                 Js3 = Now
                 Me.DialogResult = DialogResult.OK
             Catch ex As Exception
+                MsgBox(ex.Message)
             End Try
         End If
         MyBook.Application.ScreenUpdating = True

@@ -81,6 +81,7 @@ Public Class SelectDW
                 TreeView1.Nodes.Clear()
             End If
         Catch ex As Exception
+            TreeView1.EndUpdate()
             MsgBox(ex.Message)
         End Try
         ' Always True; failures are only reported through the message box.
@@ -88,7 +89,7 @@ Public Class SelectDW
     End Function
     Dim nn() As TreeNode
     Private Sub TreeView1_AfterSelect(sender As Object, e As TreeViewEventArgs) Handles TreeView1.AfterSelect
-        If nn.Length > 0 Then
+        If nn IsNot Nothing AndAlso nn.Length > 0 Then
             nn(0).ImageIndex = 0
         End If
         e.Node.SelectedImageIndex = 1

@@ -138,14 +138,14 @@ Public Class SysLog
 
             ToolStripComboBox7.Items.Clear() '页码
             ' Val gives 0 for a non-numeric reply, so no pages are listed and Log_Load has no page
-            ' to ask for.
+            ' to ask for, and the grid is emptied.
             Dim aN As Integer = Val(sPageCount)
             For i = 1 To aN
                 ToolStripComboBox7.Items.Add(i)
             Next
             ' Selecting page 1 raises SelectedIndexChanged, which runs Log_Load; this is how rows
             ' first appear.
-            If ToolStripComboBox7.Items.Count > 0 Then ToolStripComboBox7.SelectedIndex = 0
+            If ToolStripComboBox7.Items.Count > 0 Then ToolStripComboBox7.SelectedIndex = 0 Else DataGridView1.Rows.Clear()
             sPageID = ToolStripComboBox7.Text
         End If
     End Sub
@@ -205,7 +205,7 @@ Public Class SysLog
                 GetWebData.Record_Clear(YYYY)
                 ' Logged after clearing so this entry is not wiped with the rest.
                 Record("清空全部日志", "")
-                Log_Load()
+                GETPageCount()
             End If
         End If
     End Sub

@@ -12,6 +12,7 @@ Public Class FUser
             If NEWQX = MsgBoxResult.Yes Then
                 Dim pFUser_QX As New QX
                 pFUser_QX.ShowDialog()
+                pFUser_QX.Dispose()
             End If
         End If
         Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -25,12 +26,13 @@ Public Class FUser
             append = True
             LoadList()
         End If
+        pFUser_Add.Dispose()
     End Sub
 
     Private Sub LoadList()
 
-        ' The list request is authenticated with a value encrypted under pub_key.
-        Dim mUser As String = Cls_RSA.RSAEncrypt(pub_key, "valvatra")
+        ' The list request is authenticated with the logged-in user's credential.
+        Dim mUser As String = YYYY
         Dim pTargPath As Byte() = GetWebData.Get_UserList(0, mUser)
         Dim subResult As String = DecompressString(pTargPath)
         ' "False" and "None" are failure replies; these are shown as a message and the grid keeps
@@ -58,7 +60,8 @@ Public Class FUser
     End Sub
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
-        ' Assumes a row is selected; SelectedRows(0) throws when none is.
+        ' With no row selected nothing is done.
+        If DataGridView1.SelectedRows.Count = 0 Then Exit Sub
         mUserID = DataGridView1.SelectedRows(0).Cells(0).Value
         mUserName = DataGridView1.SelectedRows(0).Cells(1).Value
         ' The account with ID "000" or name "Administrator" can never be deleted.
@@ -79,11 +82,13 @@ Public Class FUser
                     Record("删除用户", mUserName)
                 End If
             End If
+            pVPass.Dispose()
         End If
 
     End Sub
 
     Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
+        If DataGridView1.SelectedRows.Count = 0 Then Exit Sub
         mUserID = DataGridView1.SelectedRows(0).Cells(0).Value
         mUserName = DataGridView1.SelectedRows(0).Cells(1).Value
         Dim subResult As String = GetWebData.User_ResetPass(mUserID, YYYY)
@@ -105,6 +110,7 @@ Public Class FUser
     End Sub
 
     Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
+        If DataGridView1.SelectedRows.Count = 0 Then Exit Sub
         mUserID = DataGridView1.SelectedRows(0).Cells(0).Value
         mUserName = DataGridView1.SelectedRows(0).Cells(1).Value
         ' A flag of 0 enables the account and 1 disables it.
@@ -120,6 +126,7 @@ Public Class FUser
     End Sub
 
     Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs) Handles ToolStripButton6.Click
+        If DataGridView1.SelectedRows.Count = 0 Then Exit Sub
         mUserID = DataGridView1.SelectedRows(0).Cells(0).Value
         mUserName = DataGridView1.SelectedRows(0).Cells(1).Value
         Dim subResult As String = GetWebData.User_Disable(mUserID, 1, YYYY)

@@ -122,6 +122,11 @@ Public Class AdminTests
         Session.Open()
         Dim id = NewUser("91C删除"), keptAfterWrong = False
         Drive(Of FUser)("用户管理", Sub(f)
+                                        ' With no row selected the four row buttons do nothing.
+                                        f.DataGridView1.ClearSelection()
+                                        For Each b In {f.ToolStripButton3, f.ToolStripButton4, f.ToolStripButton5, f.ToolStripButton6}
+                                            b.PerformClick()
+                                        Next
                                         Pick(f.DataGridView1, "000")
                                         f.ToolStripButton3.PerformClick()
                                         Pick(f.DataGridView1, id)
@@ -236,6 +241,28 @@ Public Class AdminTests
     End Sub
 
     <Fact>
+    Public Sub RightsAreTickedOnlyForTheExactCodesAndSheetsStored()
+        Session.Open()
+        Dim id = NewUser("91C精确"), keep = UserPower(2)
+        ' A catalogue with the group 2005 above 200501, and a right on a sheet of an older template.
+        GetWebData.SetPower(id, "200501", "利润表(上年)", "", "", YYYY)
+        UserPower(2) = keep & ",2005-刷新数据"
+        Dim gn As New List(Of String), sheets As New List(Of String)
+        Try
+            Drive(Of QX)("权限设置", Sub(f)
+                                         f.ToolStripComboBox1.SelectedItem = id & "-91C精确"
+                                         gn = f.CheckedListBox1.CheckedItems.Cast(Of String).Select(Function(k) k.Split("-"c)(0)).ToList()
+                                         sheets = f.CheckedListBox2.CheckedItems.Cast(Of String).ToList()
+                                     End Sub)
+        Finally
+            UserPower(2) = keep
+            GetWebData.User_Delete(id, YYYY)
+        End Try
+        Assert.Equal({"200501"}, gn)
+        Assert.Empty(sheets)
+    End Sub
+
+    <Fact>
     Public Sub RightsAuditListsTheUserOnItsUnit()
         Session.Open()
         Unit("12", "91C00", "91C总部")
@@ -261,7 +288,7 @@ Public Class AdminTests
         For Each c In {"91C10CE", "91C10MG", "91C10"}
             GetWebData.DeleteDepartment(c, mDate, YYYY)
         Next
-        Dim f5 = OpenUnits(), text = "", parent = "", children = 0
+        Dim f5 = OpenUnits(), text = "", parent = "", children = 0, kept = ""
         Run(Sub()
                 f5.TextBox1.Text = "91C-10" : f5.TextBox2.Text = "91C合并" : f5.Button1.PerformClick()
                 f5.TextBox1.Text = "91C10" : f5.TextBox2.Text = "" : f5.Button1.PerformClick()
@@ -270,9 +297,13 @@ Public Class AdminTests
                 f5.TextBox1.Text = "91C10" : f5.TextBox2.Text = "91C合并" : f5.CheckBox1.Checked = True : f5.Button1.PerformClick()
                 Dim n = f5.TreeView1.Nodes.Find("91C10", True)(0)
                 text = n.Text : parent = n.Parent.Name : children = n.Nodes.Count
+                ' A code the server refuses keeps what was typed.
+                f5.TextBox1.Text = "91C10" : f5.TextBox2.Text = "91C重复" : f5.Button1.PerformClick()
+                kept = f5.TextBox1.Text & "," & f5.TextBox2.Text
                 f5.Button2.PerformClick()
             End Sub)
-        Assert.Equal({"只能输入字母数字或汉字！", "统一社会信用代码和单位名称不能为空", "请选择一个上级单位"}, Messages)
+        Assert.Equal({"只能输入字母数字或汉字！", "统一社会信用代码和单位名称不能为空", "请选择一个上级单位", "统一社会信用代码已存在"}, Messages)
+        Assert.Equal("91C10,91C重复", kept)
         Assert.Equal("91C10-91C合并(合并报表)", text)
         Assert.Equal("91C00", parent)
         Assert.Equal(2, children)
@@ -410,7 +441,8 @@ Public Class AdminTests
     <Fact>
     Public Sub ClearLogNeedsThePasswordThenLeavesOnlyItsOwnRow()
         Session.Open()
-        Dim before = 0, afterWrong = 0, ops As New List(Of String)
+        Click("用户管理")
+        Dim before = 0, afterWrong = 0, afterFilter = -1, ops As New List(Of String)
         Drive(Of SysLog)("系统操作日志", Sub(f)
                                           before = f.DataGridView1.Rows.Count
                                           Password("wrong")
@@ -420,10 +452,14 @@ Public Class AdminTests
                                           Password(AdminPassword)
                                           f.ToolStripButton3.PerformClick()
                                           ops = Column(f.DataGridView1, 3)
+                                          ' An operation with no rows left empties the grid.
+                                          f.ToolStripComboBox1.SelectedItem = "用户管理"
+                                          afterFilter = f.DataGridView1.Rows.Count
                                       End Sub)
         Assert.Equal({"确定要删除全部系统日志么？", "密码错误！", "确定要删除全部系统日志么？"}, Messages)
         Assert.True(before > 0)
         Assert.Equal(before, afterWrong)
         Assert.Equal({"清空全部日志"}, ops)
+        Assert.Equal(0, afterFilter)
     End Sub
 End Class

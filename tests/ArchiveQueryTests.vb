@@ -160,6 +160,29 @@ Public Class ArchiveQueryTests
     End Sub
 
     <Fact>
+    Public Sub LoadArchivedMonthRefusedByTheServerKeepsTheCurrentPeriod()
+        Arrange(1991, 3, True)
+        Dim d0 = mDate, name0 = mDWName, yy0 = YYYY
+        ' The session's credential is no longer accepted, as after a password reset elsewhere.
+        Safe(Of Form2)(Sub(f)
+                           f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find("1991.3", True)(0)
+                           YYYY = Cls_RSA.RSAEncrypt(pub_key, "000,Old@2024")
+                           f.Button2.PerformClick()
+                           YYYY = yy0
+                           f.Button1.PerformClick()
+                       End Sub)
+        Try
+            Click("档案管理")
+        Finally
+            YYYY = yy0 : mDWName = name0
+        End Try
+        Assert.Equal({"False"}, Messages)
+        Assert.Equal(d0, mDate)
+        Assert.Equal("本级报表", CurentDatabaseQuestDataTable)
+        Assert.Equal("[rDepartment]", CurentDatabaseQuestDepartmentTable)
+    End Sub
+
+    <Fact>
     Public Sub DeleteArchiveNeedsAMonthAndThePassword()
         Arrange(1991, 3, True)
         Arrange(1991, 9, True)
