@@ -12,6 +12,7 @@ Partial Public Class Ribbon1
     ''' and the closing message still happen.
     ''' </summary>
     Public Sub SaveAlla(Optional List As Boolean = True)
+        Dim ofrm As Form7 = Nothing
         Try
             Dim isNoError = True
             Dim str_dw = mDW
@@ -49,7 +50,7 @@ Partial Public Class Ribbon1
             Js1 = Now()
 
             If isNoError Then
-                Dim ofrm As New Form7
+                ofrm = New Form7
                 ofrm.Show()
                 ofrm.Refresh()
                 Dim os As New Worksheet
@@ -119,7 +120,7 @@ Partial Public Class Ribbon1
                     For Each s As String In sb_value
                         sb_pic.Append(s & ",")
                         Setnum += 1
-                        If (sheetlistmm = 1000) Then
+                        If (Setnum = 1000) Then
                             Setnum = 0
                             sb_pic.Remove(sb_pic.Length - 1, 1)
                             sb_pic.Append("`")
@@ -130,7 +131,7 @@ Partial Public Class Ribbon1
                         ShowTip("服务器正在保存数据...........")
                         Js1 = Now()
 
-                        Dim gzip_bytes = CompressString(sb.ToString())
+                        Dim gzip_bytes = CompressString(sb_pic.ToString())
                         Dim sa = GetWebData.Save_TableData(str_dw, str_year, str_month, CurrentSampleTableVersion, gzip_bytes, sheetlist, YYYY)
                         Js2 = Now()
                         Debug.Print("保存全部表用时：" & (Js2 - Js1).ToString & ",共 " & counter & " 条记录")
@@ -162,6 +163,7 @@ Partial Public Class Ribbon1
                 MsgBox("本级报表保存完毕，本次更新" & counter & "条记录", MsgBoxStyle.SystemModal)
             End If
         Catch ex As Exception
+            If ofrm IsNot Nothing Then ofrm.Dispose()
             ShowTip(ex.Message)
         End Try
     End Sub
@@ -247,44 +249,49 @@ Partial Public Class Ribbon1
             Next
         End If
 
-        If sb.Length > 0 Then
-            ShowTip("正在保存数据...........")
-            sb.Remove(sb.Length - 1, 1)
-            Dim sb_pic As New StringBuilder
-            Dim sb_value As String() = sb.ToString().Split("`")
+        Try
+            If sb.Length > 0 Then
+                ShowTip("正在保存数据...........")
+                sb.Remove(sb.Length - 1, 1)
+                Dim sb_pic As New StringBuilder
+                Dim sb_value As String() = sb.ToString().Split("`")
 
-            Dim Setnum As Integer = 0
-            ' Records are joined by commas, and every 1000th comma becomes a backtick. For
-            ' example, 2500 records form groups of 1000, 1000 and 500.
-            For Each s As String In sb_value
-                sb_pic.Append(s & ",")
-                Setnum += 1
-                If (Setnum = 1000) Then
-                    Setnum = 0
+                Dim Setnum As Integer = 0
+                ' Records are joined by commas, and every 1000th comma becomes a backtick. For
+                ' example, 2500 records form groups of 1000, 1000 and 500.
+                For Each s As String In sb_value
+                    sb_pic.Append(s & ",")
+                    Setnum += 1
+                    If (Setnum = 1000) Then
+                        Setnum = 0
+                        sb_pic.Remove(sb_pic.Length - 1, 1)
+                        sb_pic.Append("`")
+                    End If
+                Next
+                If (sb_pic.Length > 0) Then
+                    ' Removes the last separator, whether a comma or, at an exact multiple of 1000, a
+                    ' backtick.
                     sb_pic.Remove(sb_pic.Length - 1, 1)
-                    sb_pic.Append("`")
-                End If
-            Next
-            If (sb_pic.Length > 0) Then
-                ' Removes the last separator, whether a comma or, at an exact multiple of 1000, a
-                ' backtick.
-                sb_pic.Remove(sb_pic.Length - 1, 1)
-                Js1 = Now()
+                    Js1 = Now()
 
-                Dim gzip_bytes = CompressString(sb_pic.ToString())
-                ' Only this sheet's name is passed as the sheet list.
-                Dim sa = GetWebData.Save_TableData(str_dw, str_year, str_month, CurrentSampleTableVersion, gzip_bytes, "'" & SqlText(str_sheetname) & "'", YYYY)
-                Js2 = Now()
-                Debug.Print("保存当前表用时：" & (Js2 - Js1).ToString)
-                If sa <> "True" Then
-                    ShowTip(sa)
-                Else
-                    ShowTip("")
+                    Dim gzip_bytes = CompressString(sb_pic.ToString())
+                    ' Only this sheet's name is passed as the sheet list.
+                    Dim sa = GetWebData.Save_TableData(str_dw, str_year, str_month, CurrentSampleTableVersion, gzip_bytes, "'" & SqlText(str_sheetname) & "'", YYYY)
+                    Js2 = Now()
+                    Debug.Print("保存当前表用时：" & (Js2 - Js1).ToString)
+                    If sa <> "True" Then
+                        ShowTip(sa)
+                    Else
+                        ShowTip("")
+                    End If
                 End If
+            Else
+                ShowTip("")
             End If
-        Else
-            ShowTip("")
-        End If
+        Catch ex As Exception
+            ofrm.Dispose()
+            Throw
+        End Try
 
         ofrm.Dispose()
         If UserProperty(4) <> "是" Then

@@ -55,7 +55,8 @@ Partial Public Class Ribbon1
             K = GetWebData.Get_CTCX(mDW, mLastWS, Y, M, SelectionAddressToString(mSelection), IIf(UserProperty(7) = "是", True, False), CurentDatabaseQuestDataTable, CurentDatabaseQuestDepartmentTable, YYYY)
             KK = DecompressString(K)
             Js2 = Now
-            ' A whole reply of "False" or "None" skips the output with no message.
+            ' A whole reply of "False" or "None" skips the output with no message; the progress
+            ' form still closes.
             If Not (KK = "False") And Not (KK = "None") Then
 
                 Dim mA, m_Cell, m_Value As String
@@ -216,6 +217,8 @@ Partial Public Class Ribbon1
                 F7.Dispose()
 
 
+            Else
+                F7.Dispose()
             End If
 
         Catch ex As Exception

@@ -235,7 +235,7 @@ Partial Public Class Ribbon1
             With ws.Range(mSelectionAddress)
                 ' Caps the loop at 10000 cells because each cell is read and written one at a
                 ' time. Numbers follow the order of .Cells, starting at 1.
-                If .Count < 10000 Then
+                If .CountLarge < 10000 Then
                     Dim i As Integer = 1
                     For Each cell As Excel.Range In .Cells
                         ' The number is always prepended, so running this twice gives "1.1.x".
@@ -259,11 +259,11 @@ Partial Public Class Ribbon1
         If MDingYiBaoBiao() = True Then
             Dim ws As Excel.Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
             With ws.Range(mSelectionAddress)
-                If .Count < 10000 Then
+                If .CountLarge < 10000 Then
                     For Each cell As Excel.Range In .Cells
-                        ' Empty cells are written back as an empty string. Other cells go through
-                        ' QuXiaoXuHao.
-                        cell.Value() = If(cell.Value() IsNot Nothing AndAlso cell.Value().ToString().Length > 0, QuXiaoXuHao(cell.Value().ToString()), "")
+                        ' Formula cells are left as they are. Empty cells are written back as an
+                        ' empty string. Other cells go through QuXiaoXuHao.
+                        If Not cell.HasFormula Then cell.Value() = If(cell.Value() IsNot Nothing AndAlso cell.Value().ToString().Length > 0, QuXiaoXuHao(cell.Value().ToString()), "")
                     Next
                 Else
                     MsgBox("活有点多，少选点", vbOKOnly)
@@ -309,7 +309,7 @@ Partial Public Class Ribbon1
                 ' Range.Replace on a single cell acts on the whole sheet, so a one-cell selection
                 ' needs confirmation. Both the ordinary space and the full-width space are
                 ' removed.
-                If .Count = 1 Then
+                If .CountLarge = 1 Then
                     If MsgBox("选择单元格只有一个，会清所整表所有空格，继续吗？", vbYesNo) = MsgBoxResult.Yes Then
                         Call .Replace(" ", "")
                         Call .Replace("　", "")
@@ -331,11 +331,12 @@ Partial Public Class Ribbon1
         If MDingYiBaoBiao() = True Then
             Dim ws As Excel.Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
             With ws.Range(mSelectionAddress)
-                ' LTrim removes leading ordinary spaces only. This button allows up to 100000
-                ' cells, ten times the limit used for numbering.
-                If .Count < 100000 Then
+                ' LTrim removes leading ordinary spaces only, and formula cells are left as they
+                ' are. This button allows up to 100000 cells, ten times the limit used for
+                ' numbering.
+                If .CountLarge < 100000 Then
                     For Each cell As Excel.Range In .Cells
-                        cell.Value() = LTrim(cell.Value)
+                        If Not cell.HasFormula Then cell.Value() = LTrim(cell.Value)
                     Next
                 Else
                     MsgBox("范围太大活太多！不干！", vbOKOnly)
@@ -352,9 +353,9 @@ Partial Public Class Ribbon1
         If MDingYiBaoBiao() = True Then
             Dim ws As Excel.Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
             With ws.Range(mSelectionAddress)
-                If .Count < 100000 Then
+                If .CountLarge < 100000 Then
                     For Each cell As Excel.Range In .Cells
-                        cell.Value() = RTrim(cell.Value)
+                        If Not cell.HasFormula Then cell.Value() = RTrim(cell.Value)
                     Next
                 Else
                     MsgBox("范围太大活太多！不干！", vbOKOnly)

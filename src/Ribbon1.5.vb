@@ -38,15 +38,15 @@ Partial Public Class Ribbon1
         r = s.Range(mSelectionAddress)
         ' Selections of 100000 cells or more are refused before anything is changed. The count
         ' covers every cell, blank or not.
-        If r.Count < 100000 Then
+        If r.CountLarge < 100000 Then
             For Each rr In r
                 ' Only cells with a numeric value and some content are rewritten. Blank and text
                 ' cells are skipped, but the number format below is still applied to them.
                 If IsNumeric(rr.Value) And rr.Formula <> "" Then
                     ' The existing formula is wrapped, so "=A1+B1" becomes
                     ' "=round((A1+B1)*1/1,-1)". Digits -1 rounds to tens: 12345 shows as 12350.
-                    ' Every "=" is removed, not only the leading one.
-                    rr.Formula = "=round((" & Replace(rr.Formula, "=", "") & ")*1/1,-1)"
+                    ' Only the leading "=" is removed, so comparisons such as ">=" stay.
+                    rr.Formula = "=round((" & Replace(rr.Formula, "=", "", 1, 1) & ")*1/1,-1)"
                 End If
             Next
             ' Four sections: positive, negative with a leading minus, zero shown blank, and text.
@@ -82,11 +82,11 @@ Partial Public Class Ribbon1
 
         s = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
         r = s.Range(mSelectionAddress)
-        If r.Count < 100000 Then
+        If r.CountLarge < 100000 Then
             For Each rr In r
                 If IsNumeric(rr.Value) And rr.Formula <> "" Then
                     ' Digits 0 rounds to whole yuan: 1234.56 becomes 1235.
-                    rr.Formula = "=round((" & Replace(rr.Formula, "=", "") & ")*1/1,0)"
+                    rr.Formula = "=round((" & Replace(rr.Formula, "=", "", 1, 1) & ")*1/1,0)"
                 End If
             Next
             r.NumberFormatLocal = "_ * #,##0_ ;_ * -#,##0_ ;_ * """"_ ;_ @_ "
@@ -115,12 +115,12 @@ Partial Public Class Ribbon1
 
         s = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
         r = s.Range(mSelectionAddress)
-        If r.Count < 100000 Then
+        If r.CountLarge < 100000 Then
             For Each rr In r
                 If IsNumeric(rr.Value) And rr.Formula <> "" Then
                     ' One decimal: 1234.56 becomes 1234.6. The format below shows the same single
                     ' decimal.
-                    rr.Formula = "=round((" & Replace(rr.Formula, "=", "") & ")*1/1,1)"
+                    rr.Formula = "=round((" & Replace(rr.Formula, "=", "", 1, 1) & ")*1/1,1)"
                 End If
             Next
             r.NumberFormatLocal = "_ * #,##0.0_ ;_ * -#,##0.0_ ;_ * """"_ ;_ @_ "
@@ -149,11 +149,11 @@ Partial Public Class Ribbon1
 
         s = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
         r = s.Range(mSelectionAddress)
-        If r.Count < 100000 Then
+        If r.CountLarge < 100000 Then
             For Each rr In r
                 If IsNumeric(rr.Value) And rr.Formula <> "" Then
                     ' Two decimals: 1234.567 becomes 1234.57.
-                    rr.Formula = "=round((" & Replace(rr.Formula, "=", "") & ")*1/1,2)"
+                    rr.Formula = "=round((" & Replace(rr.Formula, "=", "", 1, 1) & ")*1/1,2)"
                 End If
             Next
             r.NumberFormatLocal = "_ * #,##0.00_ ;_ * -#,##0.00_ ;_ * """"_ ;_ @_ "
@@ -182,13 +182,13 @@ Partial Public Class Ribbon1
 
         s = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
         r = s.Range(mSelectionAddress)
-        If r.Count < 100000 Then
+        If r.CountLarge < 100000 Then
             For Each rr In r
                 If IsNumeric(rr.Value) And rr.Formula <> "" Then
                     ' Divides by 10000 for ten-thousands, then rounds to tens of that unit:
                     ' 123456789 becomes 12345.6789, which rounds to 12350. Each run wraps the
                     ' formula again, so two clicks divide by 10000 twice.
-                    rr.Formula = "=round((" & Replace(rr.Formula, "=", "") & ")*1/10000,-1)"
+                    rr.Formula = "=round((" & Replace(rr.Formula, "=", "", 1, 1) & ")*1/10000,-1)"
                 End If
             Next
             r.NumberFormatLocal = "_ * #,##0_ ;_ * -#,##0_ ;_ * """"_ ;_ @_ "
@@ -217,11 +217,11 @@ Partial Public Class Ribbon1
 
         s = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
         r = s.Range(mSelectionAddress)
-        If r.Count < 100000 Then
+        If r.CountLarge < 100000 Then
             For Each rr In r
                 If IsNumeric(rr.Value) And rr.Formula <> "" Then
                     ' Ten-thousands to whole units: 123456 becomes 12.3456, which rounds to 12.
-                    rr.Formula = "=round((" & Replace(rr.Formula, "=", "") & ")*1/10000,0)"
+                    rr.Formula = "=round((" & Replace(rr.Formula, "=", "", 1, 1) & ")*1/10000,0)"
                 End If
             Next
             r.NumberFormatLocal = "_ * #,##0_ ;_ * -#,##0_ ;_ * """"_ ;_ @_ "
@@ -250,11 +250,11 @@ Partial Public Class Ribbon1
 
         s = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
         r = s.Range(mSelectionAddress)
-        If r.Count < 100000 Then
+        If r.CountLarge < 100000 Then
             For Each rr In r
                 If IsNumeric(rr.Value) And rr.Formula <> "" Then
                     ' Ten-thousands to one decimal: 123456 becomes 12.3.
-                    rr.Formula = "=round((" & Replace(rr.Formula, "=", "") & ")*1/10000,1)"
+                    rr.Formula = "=round((" & Replace(rr.Formula, "=", "", 1, 1) & ")*1/10000,1)"
                 End If
             Next
             r.NumberFormatLocal = "_ * #,##0.0_ ;_ * -#,##0.0_ ;_ * """"_ ;_ @_ "
@@ -283,11 +283,11 @@ Partial Public Class Ribbon1
 
         s = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
         r = s.Range(mSelectionAddress)
-        If r.Count < 100000 Then
+        If r.CountLarge < 100000 Then
             For Each rr In r
                 If IsNumeric(rr.Value) And rr.Formula <> "" Then
                     ' Ten-thousands to two decimals: 123456 becomes 12.35.
-                    rr.Formula = "=round((" & Replace(rr.Formula, "=", "") & ")*1/10000,2)"
+                    rr.Formula = "=round((" & Replace(rr.Formula, "=", "", 1, 1) & ")*1/10000,2)"
                 End If
             Next
             r.NumberFormatLocal = "_ * #,##0.00_ ;_ * -#,##0.00_ ;_ * """"_ ;_ @_ "

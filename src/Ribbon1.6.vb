@@ -197,6 +197,7 @@ Partial Public Class Ribbon1
                 End If
 
             Else
+                dlg.Dispose()
                 Exit Sub
             End If
         Catch ex As Exception
@@ -205,6 +206,7 @@ Partial Public Class Ribbon1
             Catch ex2 As Exception
 
             End Try
+            Globals.ThisAddIn.Application.ScreenUpdating = True
             MsgBox("意外错误，有必要退出系统重新进" & vbLf & ex.Message)
         End Try
 

@@ -225,7 +225,7 @@ Partial Public Class Ribbon1
     ''' <returns>true 是IP，false 不是IP</returns>
     ''' <remarks></remarks>
     Public Function IsIP(ByVal ip As String) As Boolean
-        Dim myRegex As Regex = New Regex("[0-9]{1,3}[.]{1}[0-9]{1,3}[.]{1}[0-9]{1,3}[.]{1}[0-9]{1,3}")
+        Dim myRegex As Regex = New Regex("^((25[0-5]|2[0-4][0-9]|1?[0-9]?[0-9])[.]){3}(25[0-5]|2[0-4][0-9]|1?[0-9]?[0-9])$")
 
         Return myRegex.IsMatch(ip)
     End Function

@@ -32,7 +32,10 @@ Partial Public Class Ribbon1
                 CurrentSampleTableVersion = ns.Item("BB").RefersToRange.Value2
             Catch ex As Exception
                 MsgBox("打开的电子表格非系统专用报表样式")
-                CType(Globals.ThisAddIn.Application.ActiveWorkbook, Excel.Workbook).Close()
+                ' Only the chosen file is closed, and only when it did open.
+                If Globals.ThisAddIn.Application.ActiveWorkbook IsNot Nothing AndAlso Globals.ThisAddIn.Application.ActiveWorkbook.FullName = OpenFileDialog1.FileName Then
+                    CType(Globals.ThisAddIn.Application.ActiveWorkbook, Excel.Workbook).Close()
+                End If
                 CurBook = ""
                 Result = False
             End Try
@@ -129,9 +132,8 @@ Partial Public Class Ribbon1
                 ClearAllTableA(True, False)
             End Try
             Js2 = Now
+            Record("清除全部报表内容", mDWName)
         End If
-
-        Record("清除全部报表内容", mDWName)
     End Sub
 #End Region
 

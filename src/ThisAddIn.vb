@@ -22,7 +22,7 @@ Public Class ThisAddIn
         mSelection = Target
         mSelectionAddress = Target.Address
         ' 按列查询 takes exactly two Ctrl-selected cells.
-        Globals.Ribbons.Ribbon1.Button20.Enabled = (Target.Count = 2)
+        Globals.Ribbons.Ribbon1.Button20.Enabled = (Target.CountLarge = 2)
     End Sub
 
     Private Sub Application_SheetActivate(ByVal Sh As Object) Handles Application.SheetActivate

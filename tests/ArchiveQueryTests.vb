@@ -362,6 +362,16 @@ Public Class ArchiveQueryTests
             SelectOnSheet("B3")
             Click("穿透查询")
             Assert.StartsWith("没有返回数据", Messages.Single())
+            ' A reply of False, as when the session's credential is no longer accepted, closes the progress form.
+            Dim yy0 = YYYY
+            YYYY = Cls_RSA.RSAEncrypt(pub_key, "000,Old@2024")
+            Try
+                Click("穿透查询")
+            Finally
+                YYYY = yy0
+            End Try
+            Assert.Empty(Messages)
+            Assert.Empty(Application.OpenForms.OfType(Of Form7))
         Finally
             Leave(dw0)
         End Try

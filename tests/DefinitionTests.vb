@@ -110,8 +110,10 @@ Public Class DefinitionTests
         Put(ws, "A1", "收入") : Put(ws, "A2", "成本") : Put(ws, "A3", "利润")
         Sel("A1:A3") : Click("增加序号")
         Assert.Equal("1.收入,2.成本,3.利润", String.Join(",", ws.Range("A1").Value, ws.Range("A2").Value, ws.Range("A3").Value))
-        Click("删除序号")
+        Put(ws, "A4", "=""合计""")
+        Sel("A1:A4") : Click("删除序号")
         Assert.Equal("收入,成本,利润", String.Join(",", ws.Range("A1").Value, ws.Range("A2").Value, ws.Range("A3").Value))
+        Assert.True(CBool(ws.Range("A4").HasFormula))
     End Sub
 
     <Fact>
@@ -154,9 +156,10 @@ Public Class DefinitionTests
     <Fact>
     Public Sub J54_RoundingWrapsNumbersInRound()
         Dim ws = NewSheet()
-        Put(ws, "A1", 12345) : Put(ws, "A2", "文字")
-        Sel("A1:A3") : Click("四舍五入个数为 0")
+        Put(ws, "A1", 12345) : Put(ws, "A2", "文字") : Put(ws, "A4", "=IF(1>=1,15,0)")
+        Sel("A1:A4") : Click("四舍五入个数为 0")
         Assert.Equal("=ROUND((12345)*1/1,-1)", CStr(ws.Range("A1").Formula).ToUpper)
+        Assert.Equal("=ROUND((IF(1>=1,15,0))*1/1,-1)", CStr(ws.Range("A4").Formula).ToUpper)
         Assert.Equal(12350.0, ws.Range("A1").Value)
         Assert.Equal("文字", ws.Range("A2").Value)
         Assert.Null(ws.Range("A3").Value)
@@ -210,6 +213,10 @@ Public Class DefinitionTests
         Assert.Equal("x  ", ws.Range("A3").Value)
         Click("删除右边空格")
         Assert.Equal("x", ws.Range("A3").Value)
+        ' A formula stays a formula.
+        Put(ws, "A4", "=""  y  """)
+        Sel("A4") : Click("删除左边空格") : Click("删除右边空格")
+        Assert.True(CBool(ws.Range("A4").HasFormula))
     End Sub
 
     <Fact>
@@ -321,6 +328,10 @@ Public Class DefinitionTests
             Click(label)
             Assert.Equal({"范围太大活太多！不干！"}, Messages.ToArray())
         Next
+        ' The whole sheet holds more cells than an Integer counts.
+        Sel("1:1048576")
+        Click("删除左边空格")
+        Assert.Equal({"范围太大活太多！不干！"}, Messages.ToArray())
         Assert.Equal("  收入", ws.Range("A1").Value)
     End Sub
 

@@ -91,6 +91,29 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub LoginWithAFileThatDoesNotOpenLeavesTheSystemClosed()
+        Session.Open()
+        Dim bad = IO.Path.Combine(IO.Path.GetTempPath(), "91T-bad.xlsx")
+        IO.File.WriteAllText(bad, "no workbook")
+        ' The report book is the only one open, so closing it leaves none active.
+        Run(Sub()
+                For Each wb In Host.App.Workbooks.Cast(Of Object).ToList()
+                    If wb.FullName <> CurBook Then wb.Close(False)
+                Next
+            End Sub)
+        Try
+            Answers.Clear()
+            AnswerLogin("000", AdminPassword, bad)
+            Click("开启报表系统")
+            Assert.Equal({"打开的电子表格非系统专用报表样式"}, Messages)
+            Assert.False(KG)
+            Assert.True(报表管理插件.Globals.Ribbons.Ribbon1.Button68.Visible)
+        Finally
+            Restore()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LoginRefusesAWrongPasswordAndCancelLeavesABlankBook()
         Session.Open()
         Try

@@ -399,6 +399,13 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
+        ''' <summary>The cells over all areas as a Long, so that a whole sheet (2^34 cells) does not overflow.</summary>
+        Public ReadOnly Property CountLarge As Object
+            Get
+                Return Rects.Sum(Function(a) CLng(a.Rows) * a.Cols)
+            End Get
+        End Property
+
         Public ReadOnly Property Cells As Range
             Get
                 Return New Range(Sheet, Rects)
