@@ -119,8 +119,8 @@ Public Class Form2
             UpdatePanelInformation()
             Record("调入指定年月数据", xYear & "-" & xMonth)
         Else
-            ' An error or no unit list for that period: the live period, tables and unit come back and the
-            ' dialog stays open.
+            ' An error or no unit list for that period: the live period, tables and unit come back
+            ' and the dialog stays open.
             CurentDatabaseQuestDataTable = "本级报表"
             CurentDatabaseQuestDepartmentTable = "[rDepartment]"
             mDate = OldDate
