@@ -1,8 +1,8 @@
 ''' <summary>
 ''' Session state of the report system, thin wrappers around the web service, permission and
-''' state checks, and small format helpers. The workbook data half is in Module2.vb.
+''' state checks, and small format helpers. The workbook data half is in Module1.WorkbookData.vb.
 ''' </summary>
-Module Module1
+Partial Module Module1
     ''' <summary>Current report period (the last day of its month, as the service's GetRQ).</summary>
     Public mDate As Date
     ''' <summary>Code and name of the current unit.</summary>

@@ -10,7 +10,7 @@
 ''' 公式部分 lock). Yellow 65535 cells keep their formulas. The 报表稽核 sheet is skipped, as in
 ''' SaveAlla.
 ''' </remarks>
-Module Module2
+Partial Module Module1
 
 #Region "读取数据"
     ''' <summary>Fills every report sheet with the stored values of unit dw for the period y/m.</summary>
