@@ -184,10 +184,9 @@ Partial Public Class Ribbon1
         If Not CheckUserPower_Department(mDW, True) Then Exit Sub '检查当前部门是否有权限
         If Not IsCurBook() Then Exit Sub
         Dim ws As Excel.Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
-        Dim wb As Excel.Workbook = Globals.ThisAddIn.Application.ActiveWorkbook
 
         ' The fourth argument opens print preview before the workbook is printed.
-        wb.PrintOutEx(, , , True, , , , True) '打印当前工作薄
+        Globals.ThisAddIn.Application.ActiveWorkbook.PrintOutEx(, , , True, , , , True) '打印当前工作薄
         ' Reselects the sheet that was active before printing, looking it up by name.
         Globals.ThisAddIn.Application.ActiveWorkbook.Sheets(ws.Name).select '打印后选择原来的工作表
         Call Record("工作薄打印", "")
@@ -280,24 +279,24 @@ Partial Public Class Ribbon1
     ''' "Sales.Q1", "Sales" stays as it is, and "3.5" becomes "5".
     ''' </summary>
     Public Function QuXiaoXuHao(ByVal s As String) As String
-        Dim m As String = ""
-        Dim array() As String = s.Split(".")
-        If array.Count > 1 Then
-            If IsNumeric(array(0)) Then
-                For i As Integer = 1 To array.Count - 1
-                    m = m & array(i) & "."
+        Dim result As String = ""
+        Dim segments() As String = s.Split(".")
+        If segments.Count > 1 Then
+            If IsNumeric(segments(0)) Then
+                For i As Integer = 1 To segments.Count - 1
+                    result = result & segments(i) & "."
                 Next
-                ' Removes the dot added after the last segment. array.Count > 1 guarantees at
-                ' least one segment was appended, so m is never empty here.
-                m = m.Substring(0, m.Length - 1)
+                ' Removes the dot added after the last segment. segments.Count > 1 guarantees at
+                ' least one segment was appended, so result is never empty here.
+                result = result.Substring(0, result.Length - 1)
             Else
-                m = s
+                result = s
             End If
         Else
-            m = s
+            result = s
         End If
 
-        QuXiaoXuHao = m
+        QuXiaoXuHao = result
     End Function
 
     Private Sub Button36_Click(sender As Object, e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Button36.Click

@@ -35,7 +35,7 @@ Partial Public Class Ribbon1
         ' on every exit path.
         F7.Show()
         F7.Refresh()
-        Dim K As Byte(), KK, mS, aWs As String
+        Dim replyBytes As Byte(), reply As String
         Try
             Dim mSheet As Worksheet, mLastWS As String
             mSheet = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
@@ -52,29 +52,28 @@ Partial Public Class Ribbon1
             ' up to Js2.
             Js1 = Now
             ' The flag is True only when UserProperty(7) equals "是".
-            K = GetWebData.Get_CTCX(mDW, mLastWS, Y, M, SelectionAddressToString(mSelection), IIf(UserProperty(7) = "是", True, False), CurentDatabaseQuestDataTable, CurentDatabaseQuestDepartmentTable, YYYY)
-            KK = DecompressString(K)
+            replyBytes = GetWebData.Get_CTCX(mDW, mLastWS, Y, M, SelectionAddressToString(mSelection), UserProperty(7) = "是", CurentDatabaseQuestDataTable, CurentDatabaseQuestDepartmentTable, YYYY)
+            reply = DecompressString(replyBytes)
             Js2 = Now
             ' A whole reply of "False" or "None" skips the output with no message; the progress
             ' form still closes.
-            If Not (KK = "False") And Not (KK = "None") Then
+            If Not (reply = "False") And Not (reply = "None") Then
 
-                Dim mA, m_Cell, m_Value As String
-                Dim K1() As String, KK1, F
+                Dim m_Cell, m_Value As String
+                Dim cellItems() As String
                 Dim nW As Workbook
-                Dim mAre As Range
                 Dim mColor As String
-                K1 = KK.Split("`")
+                cellItems = reply.Split("`")
                 ' The server signals no data with a first item "None" followed by a reason item,
-                ' and K1(1) needs that second item.
-                If K1(0) = "None" Then
+                ' and cellItems(1) needs that second item.
+                If cellItems(0) = "None" Then
                     Try
                         F7.Dispose()
                     Catch ex As Exception
 
                     End Try
 
-                    MsgBox("没有返回数据" + vbLf + K1(1))
+                    MsgBox("没有返回数据" + vbLf + cellItems(1))
                     Exit Sub
                 End If
                 nW = Globals.ThisAddIn.Application.Workbooks.Add
@@ -85,8 +84,8 @@ Partial Public Class Ribbon1
                 System.Windows.Forms.Application.DoEvents()
                 ShowTip("正在填充数据.........")
                 nWs.Application.ScreenUpdating = False
-                Dim mHang As Integer = 2, mZS As Integer
-                For Each cell As String In K1
+                Dim mZS As Integer
+                For Each cell As String In cellItems
                     m_Cell = cell.Split(",")(0)
                     ' Each item must be "address,value". Only the text between the first and
                     ' second comma is written. An item without a comma throws and ends in the
@@ -111,7 +110,7 @@ Partial Public Class Ribbon1
                     End If
                 Next
                 ShowTip("")
-                Dim M1 As Integer, nS As Integer
+                Dim M1 As Integer
                 ' Writing the title here makes the used range start at the first row, so after
                 ' this UsedRange.Rows.Count equals the last row index used by the ranges below. If
                 ' the title were written later, those ranges could fall one row short.
@@ -149,7 +148,6 @@ Partial Public Class Ribbon1
                 ' Workbooks.Add activates the new workbook, so ActiveWindow here is its window,
                 ' not the source sheet's.
                 Globals.ThisAddIn.Application.ActiveWindow.DisplayGridlines = False
-                Dim mA1 As Range, mA2 As Range
                 With nWs.Range(NtoA(2, 1) + ":" + NtoA(2, nWs.UsedRange.Columns.Count))
                     .HorizontalAlignment = Microsoft.Office.Interop.Excel.XlHAlign.xlHAlignCenter
                     .VerticalAlignment = Microsoft.Office.Interop.Excel.XlVAlign.xlVAlignCenter
@@ -250,8 +248,8 @@ Partial Public Class Ribbon1
             Exit Sub
         End If
 
-        Dim FF As New BackBB
-        FF.ShowDialog()
+        Dim frmBackBB As New BackBB
+        frmBackBB.ShowDialog()
 
     End Sub
 
@@ -303,10 +301,10 @@ Partial Public Class Ribbon1
         End If
 
         If MsgBox("从数据库中删除当前单位数据后无法恢复，确定要这样做吗？", vbYesNo) = vbYes Then
-            Dim K As String = GetWebData.ClearDepartmentData(mDW, mDate, YYYY)
+            Dim ret As String = GetWebData.ClearDepartmentData(mDW, mDate, YYYY)
             ' The panel refresh and table clearing below run whether or not the reply was "True".
-            If Not (K = "True") Then
-                MsgBox(K)
+            If Not (ret = "True") Then
+                MsgBox(ret)
             End If
             UpdatePanelInformation()
             ClearAllTableA(True, True)
@@ -338,10 +336,10 @@ Partial Public Class Ribbon1
 
         If MDingYiBaoBiao() Then
             '定义线
-            Dim wb As Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
+            Dim ws As Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
             ' This is the same border set CTSQL applies to drill-down tables: medium top and
             ' bottom, thin inside lines, and no left, right or diagonal lines.
-            With wb.Range(mSelectionAddress)
+            With ws.Range(mSelectionAddress)
                 .Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlDiagonalDown).LineStyle = Microsoft.Office.Interop.Excel.Constants.xlNone
                 .Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlDiagonalUp).LineStyle = Microsoft.Office.Interop.Excel.Constants.xlNone
                 .Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeLeft).LineStyle = Microsoft.Office.Interop.Excel.Constants.xlNone
@@ -386,9 +384,9 @@ Partial Public Class Ribbon1
         End If
 
         If MDingYiBaoBiao() Then
-            Dim wb As Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
+            Dim ws As Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
             ' This removes every border Button6 adds, and the gridlines are turned back on below.
-            With wb.Range(mSelectionAddress)
+            With ws.Range(mSelectionAddress)
                 .Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlDiagonalDown).LineStyle = Microsoft.Office.Interop.Excel.Constants.xlNone
                 .Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlDiagonalUp).LineStyle = Microsoft.Office.Interop.Excel.Constants.xlNone
                 .Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeLeft).LineStyle = Microsoft.Office.Interop.Excel.Constants.xlNone
@@ -412,8 +410,8 @@ Partial Public Class Ribbon1
             Exit Sub
         End If
         If MDingYiBaoBiao() Then
-            Dim wb As Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
-            With wb.Range(mSelectionAddress)
+            Dim ws As Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
+            With ws.Range(mSelectionAddress)
                 With .Interior
                     .Pattern = Microsoft.Office.Interop.Excel.XlPattern.xlPatternSolid
                     .PatternColorIndex = Microsoft.Office.Interop.Excel.XlPattern.xlPatternAutomatic
@@ -438,8 +436,8 @@ Partial Public Class Ribbon1
             Exit Sub
         End If
         If MDingYiBaoBiao() Then
-            Dim wb As Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
-            With wb.Range(mSelectionAddress)
+            Dim ws As Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
+            With ws.Range(mSelectionAddress)
                 With .Interior
                     .Pattern = Microsoft.Office.Interop.Excel.XlPattern.xlPatternSolid
                     .PatternColorIndex = Microsoft.Office.Interop.Excel.XlPattern.xlPatternAutomatic

@@ -311,14 +311,12 @@ Partial Public Class Ribbon1
         If IsCurBook() = False Then Exit Sub '每一个过程都增加判断
 
         Dim s As Microsoft.Office.Interop.Excel.Worksheet
-        Dim r As Microsoft.Office.Interop.Excel.Range
 
         If MDingYiBaoBiao() = True Then
             s = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
-            r = s.Range(mSelectionAddress)
             ' Every cell in the range gets the same formula and loses its previous content. Unlike
             ' the rounding buttons, there is no size limit.
-            r.Formula = "=dw"
+            s.Range(mSelectionAddress).Formula = "=dw"
         Else
             MsgBox("当前报表是受保护状态，不能定义样式")
         End If
@@ -334,13 +332,11 @@ Partial Public Class Ribbon1
         If IsCurBook() = False Then Exit Sub '每一个过程都增加判断
 
         Dim s As Microsoft.Office.Interop.Excel.Worksheet
-        Dim r As Microsoft.Office.Interop.Excel.Range
 
         If MDingYiBaoBiao() = True Then
             s = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
-            r = s.Range(mSelectionAddress)
             ' Same pattern as the unit placeholder: the whole range is overwritten with "=qj".
-            r.Formula = "=qj"
+            s.Range(mSelectionAddress).Formula = "=qj"
         Else
             MsgBox("当前报表是受保护状态，不能定义样式")
         End If
@@ -356,15 +352,13 @@ Partial Public Class Ribbon1
         If IsCurBook() = False Then Exit Sub '每一个过程都增加判断
 
         Dim s As Microsoft.Office.Interop.Excel.Worksheet
-        Dim r As Microsoft.Office.Interop.Excel.Range
 
         If MDingYiBaoBiao() = True Then
 
             s = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
-            r = s.Range(mSelectionAddress)
 
             ' Same pattern: the whole range is overwritten with "=bbqj".
-            r.Formula = "=bbqj"
+            s.Range(mSelectionAddress).Formula = "=bbqj"
         Else
             MsgBox("当前报表是受保护状态，不能定义样式")
         End If
@@ -437,8 +431,8 @@ Partial Public Class Ribbon1
         If CheckUserPower_GN(sender.label, True) = False Then Exit Sub
 
         If IsCurBook() = False Then Exit Sub
-        ' Chr(10) breaks the prompt into two lines. Only a Yes answer changes the in-use version.
-        If MsgBox("设置当前报表版本" & CurrentSampleTableVersion & "为在用版本吗？" & Chr(10) & "设置后其他版本的报表表样不能执行保存、上报、接收数据及存档等操作。", vbYesNo) = vbYes Then
+        ' vbLf breaks the prompt into two lines. Only a Yes answer changes the in-use version.
+        If MsgBox("设置当前报表版本" & CurrentSampleTableVersion & "为在用版本吗？" & vbLf & "设置后其他版本的报表表样不能执行保存、上报、接收数据及存档等操作。", vbYesNo) = vbYes Then
             ' The setting is saved before the in-memory value changes. After this, report
             ' templates of other versions cannot be saved, reported, received or archived.
             SetOption("当前报表版本", CurrentSampleTableVersion)   '保存设置值

@@ -24,7 +24,6 @@ Partial Public Class Ribbon1
             Dim counter As Integer = 0
             Dim str_year = Year(mDate).ToString
             Dim str_month = Month(mDate).ToString
-            Dim RW As Integer
             Dim sheetlist As String = ""
             Dim sb As New StringBuilder
 
@@ -33,9 +32,8 @@ Partial Public Class Ribbon1
             sSheetSelect = AllBiao()
 
             If List Then
-                Dim Forms2 As New SheetSelect
-                Dim dr = Forms2.ShowDialog()
-                If dr = DialogResult.OK Then
+                Dim frmSheetSelect As New SheetSelect
+                If frmSheetSelect.ShowDialog() = DialogResult.OK Then
                     isNoError = True
                 Else
                     isNoError = False
@@ -148,10 +146,9 @@ Partial Public Class Ribbon1
                     ShowTip("")
                 End If
                 ofrm.Dispose()
-                Dim a As Workbook = Globals.ThisAddIn.Application.ActiveWorkbook
                 ' Marks the workbook as saved so Excel does not prompt about unsaved changes on
                 ' close.
-                a.Saved = True
+                Globals.ThisAddIn.Application.ActiveWorkbook.Saved = True
             End If
             Js3 = Now()
             Dim s_t As New StringBuilder
@@ -212,7 +209,6 @@ Partial Public Class Ribbon1
         Dim tmp_ws1 As Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.Sheets("基础信息")
         Dim str_dw = mDW
         Dim str_sheetname = tmp_SheetSelect.Name
-        Dim sheetlist As String
 
         Dim sb As New StringBuilder
         sb.Clear()
@@ -476,9 +472,7 @@ Partial Public Class Ribbon1
             Exit Sub
         End If
         Dim frmNewPeriod As New Form2
-        Dim dr As DialogResult
-        dr = frmNewPeriod.ShowDialog
-        If dr <> DialogResult.OK Then
+        If frmNewPeriod.ShowDialog <> DialogResult.OK Then
             Exit Sub
         End If
         '清空前期数据

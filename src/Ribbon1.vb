@@ -34,11 +34,11 @@ Partial Public Class Ribbon1
     ''' False.
     ''' </summary>
     Public Function IsCurDate() As Boolean
-        Dim v As Boolean = True
+        Dim isSameDate As Boolean = True
         ' Only the calendar day is compared, so a time-of-day difference never blocks the action.
         ' Date.Parse throws if the text from GetRQ cannot be read as a date.
-        If Date.Parse(GetRQ).ToString("yyyy-MM-dd") <> mDate.ToString("yyyy-MM-dd") Then MsgBox("当前报表日期与系统报表日期不一致，不能进行此操作") : v = False
-        Return v
+        If Date.Parse(GetRQ).ToString("yyyy-MM-dd") <> mDate.ToString("yyyy-MM-dd") Then MsgBox("当前报表日期与系统报表日期不一致，不能进行此操作") : isSameDate = False
+        Return isSameDate
     End Function
     Private Sub Button17_Click(sender As Object, e As RibbonControlEventArgs) Handles Button17.Click
 
