@@ -19,7 +19,6 @@ Partial Public Class Ribbon1
 
         Try
 
-            Dim fz_flag As Boolean = False
             Dim p_num As Integer = 0
             Dim aSheet As Microsoft.Office.Interop.Excel.Worksheet = Globals.ThisAddIn.Application.ActiveSheet
             Dim mSheetName = aSheet.Name
@@ -77,15 +76,15 @@ Partial Public Class Ribbon1
 
                     NewSheet.Application.ScreenUpdating = False
 
-                    Dim x1 As String
-                    Dim y1 As String
+                    Dim cellAddress As String
+                    Dim cellValue As String
 
                     ShowTip("正在填充数据...........")
 
-                    For Each aa In SplitStr
-                        x1 = aa.Split(",")(0)
-                        y1 = aa.Split(",")(1)
-                        NewSheet.Range(x1).Value2 = y1
+                    For Each entry In SplitStr
+                        cellAddress = entry.Split(",")(0)
+                        cellValue = entry.Split(",")(1)
+                        NewSheet.Range(cellAddress).Value2 = cellValue
                     Next
 
                     ShowTip("正在用原来样式格式化表格...........")
@@ -94,13 +93,11 @@ Partial Public Class Ribbon1
                     ' sent for A1.
                     NewSheet.Range(NtoA(1, 1)).Value2 = mSheetName '第一行是大标题
 
-                    Dim ColorRows As Integer = aSheet.UsedRange.Rows.Count
 
-                    Dim LastDwData As String = ""
 
                     ' Column A of the new sheet mirrors the start column of the source row by row.
                     ' Rows line up only while the source used range starts at row 1.
-                    For p_num = 1 To ColorRows
+                    For p_num = 1 To aSheet.UsedRange.Rows.Count
                         ' A cell whose formula is exactly "=DW" keeps the text the service wrote
                         ' there, but its formatting is still copied.
                         If aSheet.Range(NtoA(p_num, S_zd)).FormulaLocal <> "=DW" Then NewSheet.Range(NtoA(p_num, 1)).Value2 = aSheet.Range(NtoA(p_num, S_zd)).Value2
@@ -312,8 +309,7 @@ Partial Public Class Ribbon1
 
         Try
             '复制上期全部表的数据
-            Dim x11 = ""
-            Dim y22 = ""
+            Dim quotedSheetNames = ""
 
             Dim sDong As Boolean = False
             sSheetSelect = AllBiao()
@@ -329,17 +325,17 @@ Partial Public Class Ribbon1
 
             ' The names are quoted as an SQL-style list with embedded quotes doubled, so "A,B'C"
             ' becomes "'A','B''C'".
-            y22 = "'" & sSheetSelect.Replace("'", "''").Replace(",", "','") & "'"
+            quotedSheetNames = "'" & sSheetSelect.Replace("'", "''").Replace(",", "','") & "'"
             If sDong = True Then
-                Dim ss = GetWebData.CopyLastMonthData(mDW, mDate, y22, CurrentSampleTableVersion, YYYY)
+                Dim copyResult = GetWebData.CopyLastMonthData(mDW, mDate, quotedSheetNames, CurrentSampleTableVersion, YYYY)
                 ' The service returns "True" on success and a message text otherwise.
-                If ss = "True" Then
+                If copyResult = "True" Then
 
                     '更新全部表的数据
                     LoadSheetAll(mDW, Year(mDate).ToString(), Month(mDate).ToString())
                     Record("复制上期数据-" & mDW, "")
                 Else
-                    MsgBox(ss)
+                    MsgBox(copyResult)
                 End If
             End If
         Catch ex As Exception
@@ -362,10 +358,9 @@ Partial Public Class Ribbon1
         SaveFileDialog1.Filter = "Excel文件|*.xlsx"
         If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
             Dim filePath = SaveFileDialog1.FileName
-            Dim ww = Globals.ThisAddIn.Application.ActiveWorkbook
             ' SaveCopyAs writes a copy and leaves the open workbook's path and saved state
             ' unchanged.
-            ww.SaveCopyAs(filePath)
+            Globals.ThisAddIn.Application.ActiveWorkbook.SaveCopyAs(filePath)
         End If
         ' The export is logged even when the dialog is cancelled.
         Record("导出报表", "")

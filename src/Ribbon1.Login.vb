@@ -39,10 +39,9 @@ Partial Public Class Ribbon1
         End Try
         Globals.ThisAddIn.Application.Workbooks.Open(mCurBook)
         CurBook = mCurBook
-        Dim 名称s As Excel.Names = Globals.ThisAddIn.Application.ActiveWorkbook.Names
         ' Named range BB holds the template version; Button68_Click compares it with the system's
         ' current version.
-        CurrentSampleTableVersion = 名称s.Item("BB").RefersToRange.Value2
+        CurrentSampleTableVersion = Globals.ThisAddIn.Application.ActiveWorkbook.Names.Item("BB").RefersToRange.Value2
         UpdatePanelInformation()
         Globals.ThisAddIn.Application.EnableEvents = True
 
@@ -149,8 +148,7 @@ Partial Public Class Ribbon1
         If MDingYiBaoBiao() = True Then
             Dim myWorksheet As Excel.Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
             ' Uses the stored mSelectionAddress, not necessarily the current selection.
-            Dim myCell As Excel.Range = myWorksheet.Range(mSelectionAddress)
-            myCell.Formula = "=bb"
+            myWorksheet.Range(mSelectionAddress).Formula = "=bb"
         Else
             MsgBox("当前报表是受保护状态，不能定义样式")
         End If
@@ -229,13 +227,13 @@ Partial Public Class Ribbon1
 
         Return myRegex.IsMatch(ip)
     End Function
-    Public Function GetRegex(ByVal s As String, ByVal r As String) As String
+    Public Function GetRegex(ByVal source As String, ByVal pattern As String) As String
 
 
-        Dim myRegex As Regex = New Regex(r)
+        Dim myRegex As Regex = New Regex(pattern)
 
         ' Returns the first match, or an empty string when nothing matches.
-        Return myRegex.Match(s).ToString
+        Return myRegex.Match(source).ToString
     End Function
 
     Public Function V_Windows() As String
@@ -303,7 +301,6 @@ Partial Public Class Ribbon1
         End If
 
         OpenCloseState(KG)
-        Dim a3 As Date = Now
 
 
         Dim a4 As Date = Now
@@ -332,9 +329,9 @@ Partial Public Class Ribbon1
 
         ' UserProperty items are 0 reload last unit, 1 sheet tabs, 2 formula bar, 3 headings. Only
         ' "是" turns an item on.
-        Globals.ThisAddIn.Application.DisplayFormulaBar = IIf(UserProperty(2) = "是", True, False)
-        DisplayHeadings = IIf(UserProperty(3) = "是", True, False) '显示行列号
-        Globals.ThisAddIn.Application.ActiveWindow.DisplayWorkbookTabs = IIf(UserProperty(1) = "是", True, False) '显示工作表标签
+        Globals.ThisAddIn.Application.DisplayFormulaBar = (UserProperty(2) = "是")
+        DisplayHeadings = (UserProperty(3) = "是") '显示行列号
+        Globals.ThisAddIn.Application.ActiveWindow.DisplayWorkbookTabs = (UserProperty(1) = "是") '显示工作表标签
 
         Dim a6 As Date = Now
         Dim mWorksheet As Excel.Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
@@ -371,19 +368,19 @@ Partial Public Class Ribbon1
         Dim a8 As Date = Now
 
         ''下拉菜单中当前报表默认高亮选中报表名称
-        Dim firstItem As RibbonDropDownItem = Me.Gallery1.Items(0)
+        Dim itemToSelect As RibbonDropDownItem = Me.Gallery1.Items(0)
         '使用查找方式查找
         For Each item As RibbonDropDownItem In Me.Gallery1.Items
             Dim curWorksheet As Excel.Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
             If item.Label = curWorksheet.Name Then
-                firstItem = item
+                itemToSelect = item
                 Exit For
             End If
 
         Next
         ' Falls back to the first gallery item when the active sheet is not listed. An empty
         ' gallery makes Items(0) throw.
-        Gallery1.SelectedItem = firstItem
+        Gallery1.SelectedItem = itemToSelect
 
         Dim a9 As Date = Now
         ''启动即打开上次关闭时的单位
@@ -402,8 +399,8 @@ Partial Public Class Ribbon1
         Dim a10 As Date = Now
         Button62.Visible = False
         ''设置菜单可用程度
-        Dim myWorkbool As Excel.Workbook = Globals.ThisAddIn.Application.ActiveWorkbook
-        myWorkbool.Saved = True
+        Dim myWorkbook As Excel.Workbook = Globals.ThisAddIn.Application.ActiveWorkbook
+        myWorkbook.Saved = True
         GX()
         Dim a11 As Date = Now
         Globals.ThisAddIn.Application.ActiveWorkbook.Sheets("基础信息").
@@ -421,7 +418,7 @@ Partial Public Class Ribbon1
         End Try
         Globals.ThisAddIn.Application.ScreenUpdating = True
 
-        myWorkbool.Application.CellDragAndDrop = False
+        myWorkbook.Application.CellDragAndDrop = False
 
         ' Button50 is shown only to user ID "000".
         If userID = "000" Then

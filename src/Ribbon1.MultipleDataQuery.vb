@@ -30,19 +30,17 @@ Partial Public Class Ribbon1
                 '关闭屏幕更新，可以提高速度
                 XlSheetMultipleData.Application.ScreenUpdating = False
                 Dim CellAddress, CellValue As String
-                Dim iRow As Integer = 2
-                Dim iCol As Integer = 0
+                Dim entryCount As Integer = 0
                 Dim Rng As Range
                 For Each item As String In iResult
                     CellAddress = item.Split(New Char() {","c})(0)
                     CellValue = item.Split(New Char() {","c})(1)
                     XlSheetMultipleData(CellAddress).Value2 = CellValue
-                    iCol = iCol + 1
+                    entryCount = entryCount + 1
                 Next
                 ShowTip("")
 
-                Dim xlrg As Range = XlSheetMultipleData(NtoA(1, 1) & ":" & NtoA(XlSheetMultipleData.UsedRange.Rows.Count, XlSheetMultipleData.UsedRange.Columns.Count))
-                With xlrg
+                With XlSheetMultipleData(NtoA(1, 1) & ":" & NtoA(XlSheetMultipleData.UsedRange.Rows.Count, XlSheetMultipleData.UsedRange.Columns.Count))
                     .Borders(XlBordersIndex.xlDiagonalDown).LineStyle = Constants.xlNone
                     .Borders(XlBordersIndex.xlDiagonalUp).LineStyle = Constants.xlNone
                     .Borders(XlBordersIndex.xlEdgeLeft).LineStyle = Constants.xlNone
@@ -110,10 +108,10 @@ Partial Public Class Ribbon1
                     .MergeCells = False
                 End With
                 Rng.NumberFormatLocal = "yyyy""年""mm""月"""
-                Dim tmpv As Object
+                Dim sourceColor As Object
                 For i As Integer = 2 To XlSheetMultipleData.UsedRange.Columns.Count - 1
-                    tmpv = XlSheet(XlSheetMultipleData(NtoA(1, i)).Value2).Cells.Interior.Color.ToString
-                    If XlSheet(XlSheetMultipleData(NtoA(1, i)).Value2).Locked = False Or tmpv = "65535" Then
+                    sourceColor = XlSheet(XlSheetMultipleData(NtoA(1, i)).Value2).Cells.Interior.Color.ToString
+                    If XlSheet(XlSheetMultipleData(NtoA(1, i)).Value2).Locked = False Or sourceColor = "65535" Then
                         XlSheetMultipleData(NtoA(2, i) & ":" & NtoA(XlSheetMultipleData.UsedRange.Rows.Count, i)).Style = "Comma"
                     End If
                 Next
@@ -130,7 +128,7 @@ Partial Public Class Ribbon1
                 Js3 = Now
                 Dim sb As New Text.StringBuilder
                 sb.Append("提取数据用时：" & (Js2 - Js1).ToString)
-                Debug.Print(sb.ToString & ",共 " & iCol & " 条数据")
+                Debug.Print(sb.ToString & ",共 " & entryCount & " 条数据")
             End If
         End If
     End Sub
@@ -143,8 +141,7 @@ Partial Public Class Ribbon1
     End Sub
 
     Private Sub Button73_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Button73.Click
-        Dim TmpBl As Boolean = OpenWorkbook()
-        KG = TmpBl
+        KG = OpenWorkbook()
         OpenCloseState(KG)
         UpdatePanelInformation()
     End Sub

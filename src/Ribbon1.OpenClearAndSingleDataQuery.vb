@@ -17,7 +17,7 @@ Partial Public Class Ribbon1
                 If Globals.ThisAddIn.Application.Workbooks.Count > 0 Then
                     ' Only one report workbook is kept open: the active one is closed before the
                     ' chosen file opens. Any error from this close is ignored.
-                    CType(Globals.ThisAddIn.Application.ActiveWorkbook, Excel.Workbook).Close()
+                    Globals.ThisAddIn.Application.ActiveWorkbook.Close()
                 End If
             Catch ex As Exception
             End Try
@@ -25,16 +25,15 @@ Partial Public Class Ribbon1
                 Globals.ThisAddIn.Application.Workbooks.Open(OpenFileDialog1.FileName)
                 CurBook = OpenFileDialog1.FileName
 
-                Dim ns As Excel.Names = Globals.ThisAddIn.Application.ActiveWorkbook.Names
                 ' A file counts as a report template only if it has the workbook name "BB". A
                 ' missing name throws, which sends the file to the catch below, where it is closed
                 ' and rejected.
-                CurrentSampleTableVersion = ns.Item("BB").RefersToRange.Value2
+                CurrentSampleTableVersion = Globals.ThisAddIn.Application.ActiveWorkbook.Names.Item("BB").RefersToRange.Value2
             Catch ex As Exception
                 MsgBox("打开的电子表格非系统专用报表样式")
                 ' Only the chosen file is closed, and only when it did open.
                 If Globals.ThisAddIn.Application.ActiveWorkbook IsNot Nothing AndAlso Globals.ThisAddIn.Application.ActiveWorkbook.FullName = OpenFileDialog1.FileName Then
-                    CType(Globals.ThisAddIn.Application.ActiveWorkbook, Excel.Workbook).Close()
+                    Globals.ThisAddIn.Application.ActiveWorkbook.Close()
                 End If
                 CurBook = ""
                 Result = False
@@ -140,10 +139,8 @@ Partial Public Class Ribbon1
 #Region "其他按钮"
     Private Sub Button21_Click_1(sender As Object, e As RibbonControlEventArgs) Handles Button21.Click
         Dim CellColor As Object
-        Dim wb As Excel.Workbook = Globals.ThisAddIn.Application.ActiveWorkbook
-        Dim ws As Excel.Worksheet = wb.ActiveSheet
-        Dim rng As Excel.Range = ws.UsedRange
-        For Each cell As Excel.Range In rng
+        Dim ws As Excel.Worksheet = Globals.ThisAddIn.Application.ActiveWorkbook.ActiveSheet
+        For Each cell As Excel.Range In ws.UsedRange
             CellColor = cell.Interior.Color.ToString()
             Debug.Print(CellColor)
         Next
@@ -222,9 +219,8 @@ Partial Public Class Ribbon1
             End If
 
 
-            Dim xl As Excel.Application = Globals.ThisAddIn.Application
             Dim rng As Excel.Range
-            Dim wb As Excel.Workbook = xl.Workbooks.Add
+            Dim wb As Excel.Workbook = Globals.ThisAddIn.Application.Workbooks.Add
             Dim ws As Excel.Worksheet = wb.ActiveSheet
 
             ' Lets the new workbook paint before the tip is shown.
@@ -241,14 +237,13 @@ Partial Public Class Ribbon1
             Dim DataValue As String
 
             ''4月26日添加
-            Dim DataTable As Integer = 2
             Dim DataNum As Integer = 0
-            For Each i As String In sp
+            For Each piece As String In sp
 
                 ' Each piece must be "address,value", for example "C4,1200" puts 1200 in C4. A
                 ' piece with no comma throws here, with screen updating already turned off.
-                Location = i.Split(",")(0)
-                DataValue = i.Split(",")(1)
+                Location = piece.Split(",")(0)
+                DataValue = piece.Split(",")(1)
 
 
                 ws(Location).Value2 = DataValue
@@ -259,11 +254,9 @@ Partial Public Class Ribbon1
             ShowTip("")
 
 
-            Dim rngBorders As Excel.Range
             ' The sheet is taken to start at A1, because the UsedRange row and column counts are
             ' used as end coordinates.
-            rngBorders = ws.Range(NtoA(1, 1) & ":" & NtoA(ws.UsedRange.Rows.Count, ws.UsedRange.Columns.Count))
-            With rngBorders
+            With ws.Range(NtoA(1, 1) & ":" & NtoA(ws.UsedRange.Rows.Count, ws.UsedRange.Columns.Count))
                 .Borders(Excel.XlBordersIndex.xlDiagonalDown).LineStyle = Excel.Constants.xlNone
                 .Borders(Excel.XlBordersIndex.xlDiagonalUp).LineStyle = Excel.Constants.xlNone
                 .Borders(Excel.XlBordersIndex.xlEdgeLeft).LineStyle = Excel.Constants.xlNone
@@ -324,13 +317,13 @@ Partial Public Class Ribbon1
                 .TintAndShade = 0
                 .PatternTintAndShade = 0
             End With
-            Dim dtLocked As Object
+            Dim queryColor As Object
             ' The test reads the queried source cell, not the new sheet, so it gives the same
             ' answer for every column: either all value columns from row 3 down get the Comma
             ' style or none do.
             For i As Integer = 2 To ws.UsedRange.Columns.Count
-                dtLocked = Query.Cells.Interior.Color.ToString()
-                If Query.Locked = False Or dtLocked = "65535" Then
+                queryColor = Query.Cells.Interior.Color.ToString()
+                If Query.Locked = False Or queryColor = "65535" Then
                     ws(NtoA(3, i) & ":" & NtoA(ws.UsedRange.Rows.Count, i)).Style = "Comma"
                 End If
             Next
