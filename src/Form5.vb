@@ -3,9 +3,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 Public Class Form5
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim sType As String
-        Dim bResult As Boolean
-        Dim sPerson As String, sMessage As String
-        Dim sQuery As String
+        Dim sMessage As String
         If VParams(TextBox1.Text) = False Or VParams(TextBox2.Text) = False Then
             MsgBox("只能输入字母数字或汉字！")
             Exit Sub
@@ -54,22 +52,18 @@ Public Class Form5
         Load_Department()
     End Sub
     Public Function Load_Department() As Boolean
-        Dim sData As String, sMessage As String
+        Dim sMonth As String
         Dim b() As Byte
         Dim ss() As String
-        Dim t As TreeNode, tFound() As TreeNode, tNode As TreeNode
+        Dim tFound() As TreeNode
         Dim s As String
-        Dim T0 As Date, T1 As Date, T2 As Date
-        Dim n As Integer
 
         Try
-            T0 = Now
             s = Year(mDate).ToString
-            sMessage = Month(mDate).ToString
-            b = GetWebData.GetDWList("", "", s, sMessage, "本级报表", "[rDepartment]", YYYY)
+            sMonth = Month(mDate).ToString
+            b = GetWebData.GetDWList("", "", s, sMonth, "本级报表", "[rDepartment]", YYYY)
             s = DecompressString(b)
             ss = s.Split("`")
-            T1 = Now
 
             TreeView1.BeginUpdate()
             TreeView1.Nodes.Clear()
@@ -104,7 +98,6 @@ Public Class Form5
                 Button6.Visible = False
             End If
 
-            T2 = Now
             ' Input fields are cleared on every reload, so each successful add leaves an empty
             ' form.
             TextBox1.Text = ""
@@ -166,20 +159,18 @@ Public Class Form5
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
-        Dim DWCode As String, DWName As String
+        Dim DWName As String, DWCode As String
         Dim mResult As Boolean, sMessage As String
         Dim TreeN As TreeNode, ParentDWCode As String
 
         If Not TreeView1.SelectedNode Is Nothing Then
-            ' DWCode holds the text after "-" and DWName the text before it. DeleteDepartment
-            ' receives DWName, and the log records DWCode.
-            DWCode = TreeView1.SelectedNode.Text.Split("-")(1)
-            DWName = TreeView1.SelectedNode.Text.Split("-")(0)
+            DWName = TreeView1.SelectedNode.Text.Split("-")(1)
+            DWCode = TreeView1.SelectedNode.Text.Split("-")(0)
             mResult = False
             ' Only leaf nodes can be deleted. A node with children is a consolidated unit, and its
             ' subsidiaries must be removed first.
             If Not TreeView1.SelectedNode.Nodes.Count > 0 Then
-                If DWCode.IndexOf("差额表") >= 0 Or DWCode.IndexOf("母公司") >= 0 Then
+                If DWName.IndexOf("差额表") >= 0 Or DWName.IndexOf("母公司") >= 0 Then
                     If Not TreeView1.SelectedNode.Parent Is Nothing Then
                         ' If the only children are these two entries, the whole consolidated unit
                         ' is removed. With three or more children, a real subsidiary is still
@@ -204,7 +195,7 @@ Public Class Form5
                             mResult = True
                         End If
                     Else
-                        sMessage = GetWebData.DeleteDepartment(DWName, mDate, YYYY)
+                        sMessage = GetWebData.DeleteDepartment(DWCode, mDate, YYYY)
                         If sMessage <> "True" Then
                             MsgBox(sMessage)
                         Else
@@ -212,7 +203,7 @@ Public Class Form5
                         End If
                     End If
                 Else
-                    sMessage = GetWebData.DeleteDepartment(DWName, mDate, YYYY)
+                    sMessage = GetWebData.DeleteDepartment(DWCode, mDate, YYYY)
                     If sMessage <> "True" Then
                         MsgBox(sMessage)
                     Else
@@ -224,7 +215,7 @@ Public Class Form5
             End If
             If mResult = True Then
                 Load_Department()
-                Record("删除单位", DWCode)
+                Record("删除单位", DWName)
             End If
         Else
             MsgBox("请选择一个单位！")
@@ -250,26 +241,20 @@ Public Class Form5
     End Sub
 
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
-        Dim iRow As Integer, iCol As Integer
-        Dim arr1, arr2, arr3
-        Dim b() As Byte
+        Dim iRow As Integer
+        Dim cellAddress, cellValue
         Dim sData As String
-        Dim ss() As String, s1 As String
-        Dim ClassName As String
-        Dim eSheet As Excel.Worksheet
+        Dim s1 As String
         Dim eBook As Excel.Workbook
         Dim eSheet2 As Excel.Worksheet
         Dim Excelrange As Excel.Range
-        Dim zname As Excel.Range
         Dim Sb As Text.StringBuilder
 
-        b = GetWebData.ExportUnitDirectory(YYYY)
-        sData = DecompressString(b)
+        sData = DecompressString(GetWebData.ExportUnitDirectory(YYYY))
         ' "False" and "None" from the service end the export without a message.
         If sData = "False" Or sData = "None" Then
             Exit Sub
         End If
-        eSheet = TryCast(Globals.ThisAddIn.Application.ActiveWorkbook?.ActiveSheet, Excel.Worksheet)
         eBook = Globals.ThisAddIn.Application.Workbooks.Add
         eSheet2 = eBook.ActiveSheet
         System.Windows.Forms.Application.DoEvents()
@@ -279,25 +264,22 @@ Public Class Form5
         eSheet2.Application.ScreenUpdating = False
         ' Rows 1 and 2 are left for the title and header, so data starts at row 3. Each record
         ' reads "number,code,name".
-        iRow = 3 : iCol = 1
-        Dim iRow0 As Integer
-        iRow0 = 2
+        iRow = 3
         Dim iCol0 As Integer
         iCol0 = 0
 
-        ss = Split(sData, "`")
-        For Each s1 In ss
-            arr1 = NtoA(iRow, 1)
-            arr2 = s1.Split(",")(0)
-            eSheet2.Range(arr1).Value2 = arr2
-            arr1 = NtoA(iRow, 2)
-            arr2 = s1.Split(",")(1)
+        For Each s1 In Split(sData, "`")
+            cellAddress = NtoA(iRow, 1)
+            cellValue = s1.Split(",")(0)
+            eSheet2.Range(cellAddress).Value2 = cellValue
+            cellAddress = NtoA(iRow, 2)
+            cellValue = s1.Split(",")(1)
             ' The leading apostrophe keeps the code as text, so Excel does not turn digit-only
             ' codes into numbers.
-            eSheet2.Range(arr1).Value2 = "'" & arr2
-            arr1 = NtoA(iRow, 3)
-            arr2 = s1.Split(",")(2)
-            eSheet2.Range(arr1).Value2 = arr2
+            eSheet2.Range(cellAddress).Value2 = "'" & cellValue
+            cellAddress = NtoA(iRow, 3)
+            cellValue = s1.Split(",")(2)
+            eSheet2.Range(cellAddress).Value2 = cellValue
             iRow += 1
         Next
         ShowTip("")

@@ -7,9 +7,7 @@ Public Class QX
         Me.Dispose()
     End Sub
     Private Sub QX_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Dim PWD As String = YYYY
-        Dim VX As Byte() = GetWebData.Get_UserList(1, PWD)
-        Dim SD As String = DecompressString(VX)
+        Dim SD As String = DecompressString(GetWebData.Get_UserList(1, YYYY))
         Dim AS1 As String() = SD.Split(",")
         ToolStripComboBox1.Items.Clear()
         Dim AS2() As String
@@ -73,14 +71,12 @@ Public Class QX
             End If
         End If
         If DW1 <> "" Then
-            Dim AS1 As String() = DW1.Split(",")
-            Call AllNodeCheckSet(TreeView1.Nodes, AS1)
+            Call AllNodeCheckSet(TreeView1.Nodes, DW1.Split(","))
         Else
             Call AllNode(TreeView1.Nodes, 2)
         End If
         If DW2 <> "" Then
-            Dim AS1 As String() = DW2.Split(",")
-            Call AllNodeCheckSet(TreeView2.Nodes, AS1)
+            Call AllNodeCheckSet(TreeView2.Nodes, DW2.Split(","))
         Else
             Call AllNode(TreeView2.Nodes, 2)
         End If
@@ -138,8 +134,8 @@ Public Class QX
     Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
         Dim GN As String = GetChecklistBoX1()
         Dim BG As String = GetChecklistBoX2()
-        Dim DW1 As String = GetChecklistBoX3()
-        Dim DW2 As String = GetChecklistBoX4()
+        Dim DW1 As String = GetUnitPowerSql()
+        Dim DW2 As String = GetUnitBackPowerSql()
         Dim VX As String = GetWebData.SetPower(ToolStripComboBox1.Text.Split("-")(0), GN, BG, DW1, DW2, YYYY)
         Dim AS1 As String() = VX.Split("`")
         If VX <> "True" Then MsgBox(VX) : Exit Sub
@@ -171,7 +167,7 @@ Public Class QX
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Private Function GetChecklistBoX3() As String
+    Private Function GetUnitPowerSql() As String
         Dim SR As New System.Text.StringBuilder
         SR.Append(AllNodeCheckGet(TreeView1.Nodes))
         If SR.Length > 0 Then
@@ -185,7 +181,7 @@ Public Class QX
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Private Function GetChecklistBoX4() As String
+    Private Function GetUnitBackPowerSql() As String
         Dim SR As New System.Text.StringBuilder
         SR.Append(AllNodeCheckGet(TreeView2.Nodes))
         If SR.Length > 0 Then
@@ -252,14 +248,12 @@ Public Class QX
     End Sub
     Public Function Load_Department(ByVal TreeViewA As TreeView, ByVal TreeViewB As TreeView) As Boolean
         Try
-            Dim T1 As DateTime = Now
             Dim RQ As String = GetWebData.GetRQ(YYYY)
             Dim Y As String = RQ.Split("-")(0)
             Dim M As String = RQ.Split("-")(1)
             Dim VX As Byte() = GetWebData.GetDWList("", "", Y, M, "本级报表", "[rDepartment]", YYYY)
             Dim S As String = DecompressString(VX)
             Dim AS1 As String() = S.Split("`")
-            Dim T2 As DateTime = Now
             TreeViewA.BeginUpdate()
             TreeViewA.Nodes.Clear()
             TreeViewB.BeginUpdate()
@@ -283,7 +277,6 @@ Public Class QX
             TreeViewB.ExpandAll()
             TreeViewA.EndUpdate()
             TreeViewB.EndUpdate()
-            Dim T3 As DateTime = Now
             ShowTip("")
         Catch ex As Exception
             TreeViewA.EndUpdate()
@@ -401,8 +394,7 @@ Public Class QX
                 Dim DW_Last As String = ""
                 Dim X As Integer = 1
                 Dim Y As Integer = 2
-                Dim AS1 As String() = S.Split("`")
-                For Each A In AS1
+                For Each A In S.Split("`")
                     Dim DW1 As String = A.Split(",")(0)
                     Dim DW2 As String = A.Split(",")(1)
                     Dim GN As String = A.Split(",")(2)
@@ -460,7 +452,7 @@ Public Class QX
                     .VerticalAlignment = XlVAlign.xlVAlignCenter
                     .Font.Bold = True
                     .Interior.Pattern = XlPattern.xlPatternSolid
-                    .Interior.PatternColorIndex = -4105
+                    .Interior.PatternColorIndex = XlPattern.xlPatternAutomatic
                     .Interior.Color = 15917529
                     .Interior.TintAndShade = 0
                     .Interior.PatternTintAndShade = 0
@@ -470,7 +462,7 @@ Public Class QX
                 End With
                 With MySheet.Range(NtoA(2, 1) & ":" & NtoA(MySheet.UsedRange.Rows.Count, 1))
                     .Interior.Pattern = XlPattern.xlPatternSolid
-                    .Interior.PatternColorIndex = -4105
+                    .Interior.PatternColorIndex = XlPattern.xlPatternAutomatic
                     .Interior.Color = 15917529
                     .Interior.TintAndShade = 0
                     .Interior.PatternTintAndShade = 0
@@ -515,8 +507,7 @@ Public Class QX
                 Dim DW_Last As String = ""
                 Dim X As Integer = 1
                 Dim Y As Integer = 2
-                Dim AS1 As String() = S.Split("`")
-                For Each A In AS1
+                For Each A In S.Split("`")
                     Dim DW1 As String = A.Split(",")(0)
                     Dim DW2 As String = A.Split(",")(1)
                     Dim GN As String = A.Split(",")(2)
@@ -574,7 +565,7 @@ Public Class QX
                     .VerticalAlignment = XlVAlign.xlVAlignCenter
                     .Font.Bold = True
                     .Interior.Pattern = XlPattern.xlPatternSolid
-                    .Interior.PatternColorIndex = -4105
+                    .Interior.PatternColorIndex = XlPattern.xlPatternAutomatic
                     .Interior.Color = 15917529
                     .Interior.TintAndShade = 0
                     .Interior.PatternTintAndShade = 0
@@ -584,7 +575,7 @@ Public Class QX
                 End With
                 With MySheet.Range(NtoA(2, 1) & ":" & NtoA(MySheet.UsedRange.Rows.Count, 1))
                     .Interior.Pattern = XlPattern.xlPatternSolid
-                    .Interior.PatternColorIndex = -4105
+                    .Interior.PatternColorIndex = XlPattern.xlPatternAutomatic
                     .Interior.Color = 15917529
                     .Interior.TintAndShade = 0
                     .Interior.PatternTintAndShade = 0
@@ -626,7 +617,6 @@ Public Class QX
             System.Windows.Forms.Application.DoEvents()
             Try
                 Call ShowTip("正在填充数据.........")
-                Dim DW_Last As String = ""
                 Dim AS1 As String() = S.Split("`")
                 For X As Integer = 0 To AS1.Count - 1
                     Dim AS2 As String() = AS1(X).Split(",")
@@ -678,7 +668,7 @@ Public Class QX
                     .VerticalAlignment = XlVAlign.xlVAlignCenter
                     .Font.Bold = True
                     .Interior.Pattern = XlPattern.xlPatternSolid
-                    .Interior.PatternColorIndex = -4105
+                    .Interior.PatternColorIndex = XlPattern.xlPatternAutomatic
                     .Interior.Color = 15917529
                     .Interior.TintAndShade = 0
                     .Interior.PatternTintAndShade = 0
@@ -690,7 +680,7 @@ Public Class QX
                 End With
                 With MySheet.Range(NtoA(2, 1) & ":" & NtoA(MySheet.UsedRange.Rows.Count, 2))
                     .Interior.Pattern = XlPattern.xlPatternSolid
-                    .Interior.PatternColorIndex = -4105
+                    .Interior.PatternColorIndex = XlPattern.xlPatternAutomatic
                     .Interior.Color = 15917529
                     .Interior.TintAndShade = 0
                     .Interior.PatternTintAndShade = 0
