@@ -82,8 +82,8 @@ Public Class Form2
         Dim OldDate As Date = mDate
         mDate = DateStoD(xYear, xMonth)
         Js1 = Now
-        Dim rs1 = GetWebData.GetDWList(UserID, "", Year(mDate).ToString, Month(mDate).ToString, CurentDatabaseQuestDataTable, CurentDatabaseQuestDepartmentTable, YYYY)
-        Dim DWListStr = DecompressString(rs1)
+        Dim compressedDWList = GetWebData.GetDWList(UserID, "", Year(mDate).ToString, Month(mDate).ToString, CurentDatabaseQuestDataTable, CurentDatabaseQuestDepartmentTable, YYYY)
+        Dim DWListStr = DecompressString(compressedDWList)
         Js2 = Now
         Debug.Print("获取单位列表用时：" & (Js2 - Js1).ToString)
         ' Any occurrence of "False" in the reply is treated as an error.

@@ -31,36 +31,35 @@ Public Class SelectDW
 #Region "树形"
     Function Load_Department() As Boolean
         Try
-            Dim ts1 As Date, ts2 As Date, ts3 As Date
+            Dim ts1 As Date, ts2 As Date
             Dim tnn() As TreeNode
-            Dim tnc As TreeNode
             ' Year and month are sent unpadded, e.g. March 2024 gives "2024" and "3".
             Dim YY As String = Year(mDate).ToString
             Dim MM As String = Month(mDate).ToString
             ts1 = Now
             Dim tmpFileByte() As Byte = GetWebData.GetDWList(UserID, TextBox1.Text, YY, MM, CurentDatabaseQuestDataTable, CurentDatabaseQuestDepartmentTable, YYYY)
-            Dim tmpCl As String = DecompressString(tmpFileByte)
+            Dim dwListText As String = DecompressString(tmpFileByte)
             ts2 = Now
             ' "False" and "None" from the service mean no list, so the tree is emptied.
-            If tmpCl <> "False" And tmpCl <> "None" Then
-                Dim fs() As String = tmpCl.Split("`")
+            If dwListText <> "False" And dwListText <> "None" Then
+                Dim records() As String = dwListText.Split("`")
                 TreeView1.BeginUpdate()
                 TreeView1.Nodes.Clear()
                 Dim ssID, ssName, ssN As String
-                For Each PathFile As String In fs
-                    If PathFile <> "" Then
+                For Each record As String In records
+                    If record <> "" Then
                         ' Each backtick-separated record is "parentKey,text"; the node key is the
                         ' text before its first hyphen.
-                        ssID = PathFile.Split(",")(0)
-                        ssName = PathFile.Split(",")(1)
-                        ssN = PathFile.Split(",")(1).Split("-")(0)
+                        ssID = record.Split(",")(0)
+                        ssName = record.Split(",")(1)
+                        ssN = record.Split(",")(1).Split("-")(0)
                         ' Parents are found by key anywhere in the tree, so a parent record must
                         ' come before its children; otherwise the child becomes a root.
                         tnn = TreeView1.Nodes.Find(ssID, True)
                         If tnn.Length > 0 Then
-                            tnc = tnn(0).Nodes.Add(ssN, ssName)
+                            tnn(0).Nodes.Add(ssN, ssName)
                         Else
-                            tnc = TreeView1.Nodes.Add(ssN, ssName)
+                            TreeView1.Nodes.Add(ssN, ssName)
                         End If
                     End If
                 Next
@@ -68,14 +67,13 @@ Public Class SelectDW
                 If TreeView1.Nodes.Count > 0 Then
                     TreeView1.TopNode = TreeView1.Nodes(0)
                 End If
-                ' Marks the current unit's node; nn is kept so AfterSelect can restore its normal
+                ' Marks the current unit's node; currentUnitNodes is kept so AfterSelect can restore its normal
                 ' icon.
-                nn = TreeView1.Nodes.Find(mDW, True)
-                If nn.Length > 0 Then
-                    nn(0).ImageIndex = 1
+                currentUnitNodes = TreeView1.Nodes.Find(mDW, True)
+                If currentUnitNodes.Length > 0 Then
+                    currentUnitNodes(0).ImageIndex = 1
                 End If
                 TreeView1.EndUpdate()
-                ts3 = Now
                 Debug.Print("获取单位名录用时:" & (ts2 - ts1).ToString)
             Else
                 TreeView1.Nodes.Clear()
@@ -87,10 +85,10 @@ Public Class SelectDW
         ' Always True; failures are only reported through the message box.
         Return True
     End Function
-    Dim nn() As TreeNode
+    Dim currentUnitNodes() As TreeNode
     Private Sub TreeView1_AfterSelect(sender As Object, e As TreeViewEventArgs) Handles TreeView1.AfterSelect
-        If nn IsNot Nothing AndAlso nn.Length > 0 Then
-            nn(0).ImageIndex = 0
+        If currentUnitNodes IsNot Nothing AndAlso currentUnitNodes.Length > 0 Then
+            currentUnitNodes(0).ImageIndex = 0
         End If
         e.Node.SelectedImageIndex = 1
     End Sub

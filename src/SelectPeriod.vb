@@ -77,7 +77,6 @@ Public Class SelectPeriod
     End Sub
     Private Sub AllNodeA(Nodes As TreeNodeCollection)
         For Each aNode As TreeNode In Nodes
-            Dim nYear = aNode.Name.Split(".")(0)
             Dim nPeriod = aNode.Name.Split(".")(1)
             ' The commas on both sides keep period "1" from matching inside "12".
             If ",3,6,9,12,".IndexOf("," & nPeriod & ",") >= 0 Then
@@ -94,7 +93,6 @@ Public Class SelectPeriod
     End Sub
     Private Sub AllNodeB(Nodes As TreeNodeCollection)
         For Each aNode As TreeNode In Nodes
-            Dim nYear = aNode.Name.Split(".")(0)
             Dim nPeriod = aNode.Name.Split(".")(1)
             If nPeriod = "12" Then
                 aNode.Checked = True
@@ -115,7 +113,6 @@ Public Class SelectPeriod
     End Sub
     Private Sub AllNodeC(Nodes As TreeNodeCollection, m1 As String)
         For Each aNode As TreeNode In Nodes
-            Dim nYear = aNode.Name.Split(".")(0)
             Dim nPeriod = aNode.Name.Split(".")(1)
             If nPeriod = m1 Then
                 aNode.Checked = True
@@ -137,9 +134,9 @@ Public Class SelectPeriod
         Dim sb As New StringBuilder
         For Each aNode As TreeNode In TreeView2.Nodes
             If aNode.Nodes.Count > 0 Then
-                Dim stra = AllNodeD(aNode.Nodes)
-                If stra <> "" Then stra = stra & ","
-                sb.Append(stra)
+                Dim checkedKeys = AllNodeD(aNode.Nodes)
+                If checkedKeys <> "" Then checkedKeys = checkedKeys & ","
+                sb.Append(checkedKeys)
             End If
         Next
         ' With nothing checked, the dialog closes as Cancel even though this is the OK button.

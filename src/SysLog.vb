@@ -7,31 +7,28 @@ Public Class SysLog
     Private sUser As String
     Private sPageSize As String
     Private sPageID As String
-    Private Y As Boolean
+    Private loaded As Boolean
 
     Private Sub SysLog_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Record("查看系统操作日志", "")
 
         ' Handlers fire while the combos below are filled and selected; this flag keeps them from
         ' calling the server until loading is done.
-        Y = False
+        loaded = False
 
         ' The reply holds four backtick-separated parts: years, months, operations, users, each
         ' comma-separated. Fewer than four parts throws here.
-        Dim sDate As String = GetWebData.Record_Other(YYYY)
-        Dim sDates() As String = sDate.Split("`")
+        Dim sDates() As String = GetWebData.Record_Other(YYYY).Split("`")
 
         ToolStripComboBox3.Items.Clear() '年度起
         ToolStripComboBox5.Items.Clear() '年度止
-        Dim sY() As String = sDates(0).Split(",")
-        For Each s As String In sY
+        For Each s As String In sDates(0).Split(",")
             ToolStripComboBox3.Items.Add(s)
             ToolStripComboBox5.Items.Add(s)
         Next
         ToolStripComboBox4.Items.Clear() '月度起
         ToolStripComboBox6.Items.Clear() '月度止
-        Dim sM() As String = sDates(1).Split(",")
-        For Each s As String In sM
+        For Each s As String In sDates(1).Split(",")
             ToolStripComboBox4.Items.Add(s)
             ToolStripComboBox6.Items.Add(s)
         Next
@@ -67,13 +64,13 @@ Public Class SysLog
 
         ' Set only after every selection is made, so the single GETPageCount call below does the
         ' first query.
-        Y = True
+        loaded = True
 
         GETPageCount()
     End Sub
 
     Private Sub Log_Load()
-        If Y = False Then
+        If loaded = False Then
             Exit Sub
         End If
 
@@ -90,22 +87,21 @@ Public Class SysLog
         If Y1 <> "" And Y2 <> "" And M1 <> "" And M2 <> "" And sPageSize <> "" And sPageID <> "" Then
             Js1 = Now
             Dim compressedData As Byte() = GetWebData.Record_Load(Y1, M1, Y2, M2, ToDO, sUser, sPageSize, sPageID, YYYY)
-            Dim jsons As String = DecompressString(compressedData)
+            Dim logText As String = DecompressString(compressedData)
             Js2 = Now
             ' "False" and "None" are replies that carry no rows; the grid is emptied instead.
-            If jsons <> "False" And jsons <> "None" Then
+            If logText <> "False" And logText <> "None" Then
                 Debug.Print("获取日志明细用时：" & (Js2 - Js1).ToString)
                 DataGridView1.Rows.Clear()
 
-                Dim ss() As String = jsons.Split("`")
+                Dim ss() As String = logText.Split("`")
                 Dim aID As Integer = 1
                 For Each s As String In ss
                     ' A running number is put first to fill the 序号 column. A comma inside any
                     ' field splits it into an extra column.
                     s = aID & "," & s
 
-                    Dim sLine As String() = s.Split(",")
-                    DataGridView1.Rows.Add(sLine)
+                    DataGridView1.Rows.Add(s.Split(","))
 
                     aID = aID + 1
                 Next
@@ -117,7 +113,7 @@ Public Class SysLog
     End Sub
 
     Private Sub GETPageCount()
-        If Y = False Then
+        If loaded = False Then
             Exit Sub
         End If
 
@@ -155,34 +151,34 @@ Public Class SysLog
         Me.DialogResult = DialogResult.Cancel
     End Sub
 
-    Private Sub ToolStripComboBox1_Click(sender As Object, e As EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
+    Private Sub ToolStripComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         GETPageCount()
     End Sub
 
-    Private Sub ToolStripComboBox2_Click(sender As Object, e As EventArgs) Handles ToolStripComboBox2.SelectedIndexChanged
+    Private Sub ToolStripComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ToolStripComboBox2.SelectedIndexChanged
         GETPageCount()
     End Sub
 
-    Private Sub ToolStripComboBox3_Click(sender As Object, e As EventArgs) Handles ToolStripComboBox3.SelectedIndexChanged
+    Private Sub ToolStripComboBox3_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ToolStripComboBox3.SelectedIndexChanged
         GETPageCount()
     End Sub
 
-    Private Sub ToolStripComboBox4_Click(sender As Object, e As EventArgs) Handles ToolStripComboBox4.SelectedIndexChanged
+    Private Sub ToolStripComboBox4_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ToolStripComboBox4.SelectedIndexChanged
         GETPageCount()
     End Sub
 
-    Private Sub ToolStripComboBox5_Click(sender As Object, e As EventArgs) Handles ToolStripComboBox5.SelectedIndexChanged
+    Private Sub ToolStripComboBox5_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ToolStripComboBox5.SelectedIndexChanged
         GETPageCount()
     End Sub
 
-    Private Sub ToolStripComboBox6_Click(sender As Object, e As EventArgs) Handles ToolStripComboBox6.SelectedIndexChanged
+    Private Sub ToolStripComboBox6_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ToolStripComboBox6.SelectedIndexChanged
         GETPageCount()
     End Sub
 
     ''' <summary>
     ''' Page count depends on page size, so pages are counted again.
     ''' </summary>
-    Private Sub ToolStripComboBox8_Click(sender As Object, e As EventArgs) Handles ToolStripComboBox8.SelectedIndexChanged
+    Private Sub ToolStripComboBox8_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ToolStripComboBox8.SelectedIndexChanged
         GETPageCount()
     End Sub
 
@@ -190,7 +186,7 @@ Public Class SysLog
         Log_Load()
     End Sub
 
-    Private Sub ToolStripComboBox7_Click(sender As Object, e As EventArgs) Handles ToolStripComboBox7.SelectedIndexChanged
+    Private Sub ToolStripComboBox7_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ToolStripComboBox7.SelectedIndexChanged
         Log_Load()
     End Sub
 
@@ -198,8 +194,7 @@ Public Class SysLog
         ' Permission is checked against the button caption.
         If Not CheckUserPower_GN(sender.text, True) Then Exit Sub
 
-        Dim aMsg As String = "确定要删除全部系统日志么？"
-        If MsgBox(aMsg, vbYesNo) = 6 Then
+        If MsgBox("确定要删除全部系统日志么？", vbYesNo) = vbYes Then
             Dim VPass As New VPass
             If VPass.ShowDialog() = DialogResult.OK Then
                 GetWebData.Record_Clear(YYYY)

@@ -8,8 +8,7 @@ Public Class FUser
     Dim append As Boolean = False
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         If append Then
-            Dim NEWQX = MsgBox("新增了用户，要设置其权限吗", MsgBoxStyle.YesNo)
-            If NEWQX = MsgBoxResult.Yes Then
+            If MsgBox("新增了用户，要设置其权限吗", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 Dim pFUser_QX As New QX
                 pFUser_QX.ShowDialog()
                 pFUser_QX.Dispose()
@@ -32,23 +31,22 @@ Public Class FUser
     Private Sub LoadList()
 
         ' The list request is authenticated with the logged-in user's credential.
-        Dim mUser As String = YYYY
-        Dim pTargPath As Byte() = GetWebData.Get_UserList(0, mUser)
-        Dim subResult As String = DecompressString(pTargPath)
+        Dim compressedList As Byte() = GetWebData.Get_UserList(0, YYYY)
+        Dim subResult As String = DecompressString(compressedList)
         ' "False" and "None" are failure replies; these are shown as a message and the grid keeps
         ' its previous rows.
         If subResult <> "False" And subResult <> "None" Then
-            Dim Builds As String() = subResult.Split(New Char() {","c})
+            Dim userRecords As String() = subResult.Split(New Char() {","c})
             DataGridView1.Rows.Clear()
-            For Each Build In Builds
+            For Each userRecord In userRecords
                 ' Each comma-separated entry holds ID, name and active flag in that order,
                 ' separated by hyphens.
-                Dim UserID As String = Build.Split(New Char() {"-"c})(0)
-                Dim UserName As String = Build.Split(New Char() {"-"c})(1)
-                Dim UserActive As String = Build.Split(New Char() {"-"c})(2)
+                Dim UserID As String = userRecord.Split(New Char() {"-"c})(0)
+                Dim UserName As String = userRecord.Split(New Char() {"-"c})(1)
+                Dim UserDisabled As String = userRecord.Split(New Char() {"-"c})(2)
                 ' A flag of "1" marks the account as disabled, matching User_Disable called with
                 ' 1.
-                DataGridView1.Rows.Add(UserID, UserName, IIf(UserActive = "1", "禁用", ""))
+                DataGridView1.Rows.Add(UserID, UserName, IIf(UserDisabled = "1", "禁用", ""))
             Next
         Else
             MsgBox(subResult)
@@ -69,8 +67,7 @@ Public Class FUser
             MsgBox("Administrator用户是系统管理员账户，不能删除")
             Exit Sub
         End If
-        Dim Msg = MsgBox("删除用户 " & mUserID & "," & mUserName & " 吗？", MsgBoxStyle.YesNo)
-        If Msg = MsgBoxResult.Yes Then
+        If MsgBox("删除用户 " & mUserID & "," & mUserName & " 吗？", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             Dim pVPass As New VPass
             ' The delete request is sent only after the password dialog returns OK.
             If pVPass.ShowDialog = Windows.Forms.DialogResult.OK Then
