@@ -134,11 +134,11 @@ Partial Module Module1
         ClearAll(Tip, Saved, False)
     End Sub
 
-    ''' <summary>清除当前内容: clears the entered data of the active sheet; flag shows the progress.</summary>
-    Public Sub ClearCurrentTable(flag As Boolean)
+    ''' <summary>清除当前内容: clears the entered data of the active sheet; Tip shows the progress.</summary>
+    Public Sub ClearCurrentTable(Tip As Boolean)
         Dim ws As Microsoft.Office.Interop.Excel.Worksheet = Globals.ThisAddIn.Application.ActiveSheet
         If ws.Name = "报表稽核" Then Exit Sub
-        If flag Then ShowTip("正在清除 " & ws.Name)
+        If Tip Then ShowTip("正在清除 " & ws.Name)
         ClearSheet(ws)
         ShowTip("")
     End Sub
@@ -211,9 +211,9 @@ Partial Module Module1
     ''' <summary>
     ''' At login: downloads the template of the version in use, saves it in the temp folder and
     ''' opens it as OpenWorkbook does. False when the server has no such template (the caller then
-    ''' lets the user pick a local file) or it cannot be opened; flag shows why it failed.
+    ''' lets the user pick a local file) or it cannot be opened; showMsg shows why it failed.
     ''' </summary>
-    Public Function DownLoadNewSampleTable(flag As Boolean) As Boolean
+    Public Function DownLoadNewSampleTable(showMsg As Boolean) As Boolean
         If SystemSampleTableVersion = "" Then Return False
         Dim b As Byte() = GetWebData.SampleTable_DownLoad(SystemSampleTableVersion, YYYY)
         If b Is Nothing OrElse b.Length = 0 Then Return False
@@ -234,10 +234,9 @@ Partial Module Module1
             app.Workbooks.Open(path)
             opened = True
             CurBook = path
-            Dim ns As Microsoft.Office.Interop.Excel.Names = app.ActiveWorkbook.Names
-            CurrentSampleTableVersion = ns.Item("BB").RefersToRange.Value2
+            CurrentSampleTableVersion = app.ActiveWorkbook.Names.Item("BB").RefersToRange.Value2
         Catch ex As Exception
-            If flag Then MsgBox("下载的报表样表不能打开：" & ex.Message)
+            If showMsg Then MsgBox("下载的报表样表不能打开：" & ex.Message)
             Try
                 If opened Then app.ActiveWorkbook.Close(False)
             Catch ex2 As Exception

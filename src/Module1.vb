@@ -43,7 +43,6 @@ Partial Module Module1
     Public UserName As String = ""
     ''' <summary>Full path of the open report workbook; IsCurBook compares ActiveWorkbook.FullName with it.</summary>
     Public CurBook As String = ""
-    Public OldBook As String = ""
     ''' <summary>The live unit, kept while an archived period is loaded.</summary>
     Public OldDW As String = ""
     ''' <summary>The system's current report date (GetRQ at login).</summary>

@@ -1,4 +1,4 @@
-' Jobs of administration (J34–J46): users, rights, units, options and the operation log.
+' Jobs of administration: users, rights, units, options and the operation log.
 ' Units made here have codes starting 91C and users names starting 91C, apart from other classes.
 <Collection("add-in")>
 Public Class AdminTests

@@ -1,4 +1,4 @@
-' Jobs of the report data (J10–J21): save, print, export, refresh, clear, copy last month, delete
+' Jobs of the report data: save, print, export, refresh, clear, copy last month, delete
 ' the unit's data, choose a unit or a sheet, merge, submit and return; and the rules they rest on
 ' (template version, period, an already submitted report). Units are arranged on the server with
 ' codes 91B…; a job acts on the current unit mDW as the 单位 job leaves it.

@@ -1,4 +1,4 @@
-' Jobs of the tab 报表定义 (J47-J64): each test works on a sheet of its own added by 增加新表, and
+' Jobs of the tab 报表定义: each test works on a sheet of its own added by 增加新表, and
 ' the fixture reopens the template at the end, so other classes find it as described.
 Public Class TemplateReopener
     Implements IDisposable
@@ -48,7 +48,7 @@ Public Class DefinitionTests
     End Function
 
     <Fact>
-    Public Sub J60_AddSheetInsertsAfterTheActiveOne()
+    Public Sub AddSheetInsertsAfterTheActiveOne()
         Session.Open()
         Dim wb = Host.App.ActiveWorkbook
         Dim count = wb.Sheets.Count
@@ -61,7 +61,7 @@ Public Class DefinitionTests
     End Sub
 
     <Fact>
-    Public Sub J47_CellRolesGetTheirFillAndLock()
+    Public Sub CellRolesGetTheirFillAndLock()
         Dim ws = NewSheet()
         Sel("A1:A2") : Click("固定内容")
         Sel("B1:B2") : Click("填报内容")
@@ -75,23 +75,23 @@ Public Class DefinitionTests
     End Sub
 
     <Fact>
-    Public Sub J48_BordersAreDrawnAndRemoved()
+    Public Sub BordersAreDrawnAndRemoved()
         Dim ws = NewSheet()
         Sel("A1:B2") : Click("表格画线")
-        Assert.Equal(-4138, ws.Range("A1").Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).Weight)
-        Assert.Equal(-4138, ws.Range("B2").Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeBottom).Weight)
-        Assert.Equal(2, ws.Range("B1").Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlInsideVertical).Weight)
-        Assert.Equal(2, ws.Range("A2").Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlInsideHorizontal).Weight)
-        Assert.Equal(-4142, ws.Range("A1").Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeLeft).LineStyle)
+        Assert.Equal(CInt(Microsoft.Office.Interop.Excel.XlBorderWeight.xlMedium), ws.Range("A1").Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).Weight)
+        Assert.Equal(CInt(Microsoft.Office.Interop.Excel.XlBorderWeight.xlMedium), ws.Range("B2").Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeBottom).Weight)
+        Assert.Equal(CInt(Microsoft.Office.Interop.Excel.XlBorderWeight.xlThin), ws.Range("B1").Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlInsideVertical).Weight)
+        Assert.Equal(CInt(Microsoft.Office.Interop.Excel.XlBorderWeight.xlThin), ws.Range("A2").Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlInsideHorizontal).Weight)
+        Assert.Equal(CInt(Microsoft.Office.Interop.Excel.Constants.xlNone), ws.Range("A1").Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeLeft).LineStyle)
         Assert.False(Host.App.ActiveWindow.DisplayGridlines)
         Click("取消画线")
-        Assert.Equal(-4142, ws.Range("A1").Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle)
-        Assert.Equal(-4142, ws.Range("A2").Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlInsideHorizontal).LineStyle)
+        Assert.Equal(CInt(Microsoft.Office.Interop.Excel.Constants.xlNone), ws.Range("A1").Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop).LineStyle)
+        Assert.Equal(CInt(Microsoft.Office.Interop.Excel.Constants.xlNone), ws.Range("A2").Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlInsideHorizontal).LineStyle)
         Assert.True(Host.App.ActiveWindow.DisplayGridlines)
     End Sub
 
     <Fact>
-    Public Sub J49_TextAndAccountingFormats()
+    Public Sub TextAndAccountingFormats()
         Dim ws = NewSheet()
         Sel("A1") : Click("文本格式")
         Put(ws, "A1", "0012")
@@ -105,7 +105,7 @@ Public Class DefinitionTests
     End Sub
 
     <Fact>
-    Public Sub J50_NumberingIsAddedAndRemoved()
+    Public Sub NumberingIsAddedAndRemoved()
         Dim ws = NewSheet()
         Put(ws, "A1", "收入") : Put(ws, "A2", "成本") : Put(ws, "A3", "利润")
         Sel("A1:A3") : Click("增加序号")
@@ -117,7 +117,7 @@ Public Class DefinitionTests
     End Sub
 
     <Fact>
-    Public Sub J51_IndentGoesUpAndStopsAtZero()
+    Public Sub IndentGoesUpAndStopsAtZero()
         Dim ws = NewSheet()
         Put(ws, "A1", "项目")
         Sel("A1")
@@ -128,18 +128,18 @@ Public Class DefinitionTests
     End Sub
 
     <Fact>
-    Public Sub J52_MergeAndCentreKeepsTheUpperLeftValue()
+    Public Sub MergeAndCentreKeepsTheUpperLeftValue()
         Dim ws = NewSheet()
         Put(ws, "A1", "标题") : Put(ws, "C1", "x")
         Sel("A1:D1") : Click("合并居中")
         Assert.True(CBool(ws.Range("A1:D1").MergeCells))
-        Assert.Equal(-4108, ws.Range("A1").HorizontalAlignment)
+        Assert.Equal(CInt(Microsoft.Office.Interop.Excel.XlHAlign.xlHAlignCenter), ws.Range("A1").HorizontalAlignment)
         Assert.Equal("标题", ws.Range("A1").Value)
         Assert.Null(ws.Range("C1").Value)
     End Sub
 
     <Fact>
-    Public Sub J53_SumFormPutsSumsInTheLastRow()
+    Public Sub SumFormPutsSumsInTheLastRow()
         Dim ws = NewSheet()
         Put(ws, "B3", 1) : Put(ws, "B4", 2) : Put(ws, "B5", 3) : Put(ws, "C3", 10)
         Sel("B3:C6") : Click("设置求和公式")
@@ -154,7 +154,7 @@ Public Class DefinitionTests
     End Sub
 
     <Fact>
-    Public Sub J54_RoundingWrapsNumbersInRound()
+    Public Sub RoundingWrapsNumbersInRound()
         Dim ws = NewSheet()
         Put(ws, "A1", 12345) : Put(ws, "A2", "文字") : Put(ws, "A4", "=IF(1>=1,15,0)")
         Sel("A1:A4") : Click("四舍五入个数为 0")
@@ -167,7 +167,7 @@ Public Class DefinitionTests
     End Sub
 
     <Fact>
-    Public Sub J55_WanYuanDividesBy10000()
+    Public Sub WanYuanDividesBy10000()
         Dim ws = NewSheet()
         Put(ws, "A1", 123456)
         Sel("A1") : Click("万元取整")
@@ -176,7 +176,7 @@ Public Class DefinitionTests
     End Sub
 
     <Fact>
-    Public Sub J56_KeywordFormulasShowTheBasicInformation()
+    Public Sub KeywordFormulasShowTheBasicInformation()
         Dim ws = NewSheet()
         Dim info = Host.App.ActiveWorkbook.Sheets("基础信息")
         Sel("A1") : Click("设置单位名称")
@@ -191,7 +191,7 @@ Public Class DefinitionTests
     End Sub
 
     <Fact>
-    Public Sub J57_FreezePanesToggles()
+    Public Sub FreezePanesToggles()
         NewSheet()
         Sel("B3") : Click("冻结窗格")
         Assert.True(Host.App.ActiveWindow.FreezePanes)
@@ -200,7 +200,7 @@ Public Class DefinitionTests
     End Sub
 
     <Fact>
-    Public Sub J58_SpacesAreRemoved()
+    Public Sub SpacesAreRemoved()
         Dim ws = NewSheet()
         Put(ws, "A1", "  a b　") : Put(ws, "A3", "  x  ")
         Sel("A1")
@@ -220,7 +220,7 @@ Public Class DefinitionTests
     End Sub
 
     <Fact>
-    Public Sub J59_MergeFlagColoursTheTab()
+    Public Sub MergeFlagColoursTheTab()
         Dim ws = NewSheet()
         Click("合并标志")
         Assert.Equal(5296274.0, ws.Tab.Color)
@@ -230,7 +230,7 @@ Public Class DefinitionTests
     End Sub
 
     <Fact>
-    Public Sub J61_LockAndUnlockTheSheet()
+    Public Sub LockAndUnlockTheSheet()
         Dim ws = NewSheet()
         Dim op = "锁定工作表" & ws.Name, logged = LogCount(op)
         Sel("B1") : Click("填报内容")
@@ -251,7 +251,7 @@ Public Class DefinitionTests
     End Sub
 
     <Fact>
-    Public Sub J62_WorkbookLockBlocksTheMergeFlagAndCancelRevertsTheToggle()
+    Public Sub WorkbookLockBlocksTheMergeFlagAndCancelRevertsTheToggle()
         Dim ws = NewSheet()
         Dim wb = Host.App.ActiveWorkbook
         Dim toggle = 报表管理插件.Globals.Ribbons.Ribbon1.ToggleButton3
@@ -278,7 +278,7 @@ Public Class DefinitionTests
     End Sub
 
     <Fact>
-    Public Sub J64_RandomFillFillsTheWhiteInputCells()
+    Public Sub RandomFillFillsTheWhiteInputCells()
         Session.Open()
         Assert.True(报表管理插件.Globals.Ribbons.Ribbon1.Button50.Visible)
         Dim ws = Host.App.ActiveWorkbook.Sheets("资产负债表")
