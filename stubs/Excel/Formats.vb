@@ -64,7 +64,7 @@ Namespace Microsoft.Office.Interop.Excel
             Set(value As Object)
                 Dim v = CInt(value)
                 mRange.SetStyle(Sub(s)
-                                    If v = -4142 Then
+                                    If v = Constants.xlNone Then
                                         s.Fill.PatternType = XLFillPatternValues.None
                                     ElseIf s.Fill.PatternType = XLFillPatternValues.None Then
                                         s.Fill.PatternType = XLFillPatternValues.Solid
@@ -231,8 +231,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Return If(Current() = XLBorderStyleValues.None, -4142, 1)
             End Get
             Set(value As Object)
-                Dim v = CInt(value)
-                If v = -4142 Then
+                If CInt(value) = XlLineStyle.xlLineStyleNone Then
                     Apply(XLBorderStyleValues.None, Nothing)
                 ElseIf Current() = XLBorderStyleValues.None OrElse Current() = XLBorderStyleValues.Dashed OrElse Current() = XLBorderStyleValues.Dotted Then
                     Apply(XLBorderStyleValues.Thin, Nothing)
@@ -252,9 +251,9 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
             Set(value As Object)
                 Select Case CInt(value)
-                    Case 1 : Apply(XLBorderStyleValues.Hair, Nothing)
-                    Case -4138 : Apply(XLBorderStyleValues.Medium, Nothing)
-                    Case 4 : Apply(XLBorderStyleValues.Thick, Nothing)
+                    Case XlBorderWeight.xlHairline : Apply(XLBorderStyleValues.Hair, Nothing)
+                    Case XlBorderWeight.xlMedium : Apply(XLBorderStyleValues.Medium, Nothing)
+                    Case XlBorderWeight.xlThick : Apply(XLBorderStyleValues.Thick, Nothing)
                     Case Else : Apply(XLBorderStyleValues.Thin, Nothing)
                 End Select
             End Set

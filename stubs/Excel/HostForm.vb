@@ -164,8 +164,7 @@ Namespace ExcelStandIn
                     it.Enabled = c.Enabled
                     Dim ic = TryCast(c, RibbonImageControl)
                     If ic IsNot Nothing AndAlso ic.Image IsNot Nothing Then it.Image = New Bitmap(ic.Image, 16, 16)
-                    Dim target = c
-                    AddHandler it.Click, Sub() DoClick(target)
+                    AddHandler it.Click, Sub() DoClick(c)
                 End If
             Next
             menu.Show(anchor, New Point(0, anchor.Height))
@@ -176,9 +175,8 @@ Namespace ExcelStandIn
             Dim menu As New ContextMenuStrip
             For Each item In g.Items
                 Dim it As New ToolStripMenuItem(item.Label) With {.Checked = item Is g.SelectedItem}
-                Dim picked = item
                 AddHandler it.Click, Sub()
-                                         g.SelectedItem = picked
+                                         g.SelectedItem = item
                                          DoClick(g)
                                      End Sub
                 menu.Items.Add(it)
@@ -209,8 +207,7 @@ Namespace ExcelStandIn
                     For Each ws As Xl.Worksheet In wb.Sheets
                         If ws.Visible <> Xl.XlSheetVisibility.xlSheetVisible Then Continue For
                         Dim b As New ToolStripButton(ws.Name) With {.Checked = ws Is wb.ActiveSheet}
-                        Dim target = ws
-                        AddHandler b.Click, Sub() Guard(Sub() target.Select())
+                        AddHandler b.Click, Sub() Guard(Sub() ws.Select())
                         mSheetTabs.Items.Add(b)
                     Next
                 End If

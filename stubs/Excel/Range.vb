@@ -354,8 +354,7 @@ Namespace Microsoft.Office.Interop.Excel
                 If c.HasFormula Then
                     If c.FormulaA1.Contains(w) Then c.FormulaA1 = c.FormulaA1.Replace(w, rep)
                 ElseIf c.Value.Type = XLDataType.Text AndAlso c.GetText().Contains(w) Then
-                    Dim quoted = c.Style.IncludeQuotePrefix
-                    Enter(c, If(quoted, "'", "") & c.GetText().Replace(w, rep))
+                    Enter(c, If(c.Style.IncludeQuotePrefix, "'", "") & c.GetText().Replace(w, rep))
                 End If
             Next
             Changed()
@@ -444,8 +443,7 @@ Namespace Microsoft.Office.Interop.Excel
                 If TypeOf RowIndex Is String AndAlso ColumnIndex Is Nothing Then
                     Dim s = CStr(RowIndex)
                     If Kind = RangeKind.Columns AndAlso Not s.Contains(":") AndAlso Regex.IsMatch(s, "^[A-Za-z]+$") Then s = s & ":" & s
-                    Dim r = Parse(Sheet, s, a.R1 - 1, a.C1 - 1)
-                    Return New Range(Sheet, r.Rects, Kind)
+                    Return New Range(Sheet, Parse(Sheet, s, a.R1 - 1, a.C1 - 1).Rects, Kind)
                 End If
                 Select Case Kind
                     Case RangeKind.Rows
@@ -644,7 +642,7 @@ Namespace Microsoft.Office.Interop.Excel
         Public Property ReadingOrder As Integer
             Get
                 Dim o = FirstCell.Style.Alignment.ReadingOrder
-                Return If(o = XLAlignmentReadingOrderValues.LeftToRight, -5003, If(o = XLAlignmentReadingOrderValues.RightToLeft, -5004, -5002))
+                Return If(o = XLAlignmentReadingOrderValues.LeftToRight, -5003, If(o = XLAlignmentReadingOrderValues.RightToLeft, -5004, Constants.xlContext))
             End Get
             Set(value As Integer)
                 SetStyle(Sub(s) s.Alignment.ReadingOrder = If(value = -5003, XLAlignmentReadingOrderValues.LeftToRight,
@@ -795,8 +793,8 @@ Namespace Microsoft.Office.Interop.Excel
     Friend Module XlAlign
         Function FromH(h As XLAlignmentHorizontalValues) As Integer
             Select Case h
-                Case XLAlignmentHorizontalValues.Center : Return -4108
-                Case XLAlignmentHorizontalValues.Left : Return -4131
+                Case XLAlignmentHorizontalValues.Center : Return XlHAlign.xlHAlignCenter
+                Case XLAlignmentHorizontalValues.Left : Return XlHAlign.xlHAlignLeft
                 Case XLAlignmentHorizontalValues.Right : Return -4152
                 Case XLAlignmentHorizontalValues.Justify : Return -4130
                 Case XLAlignmentHorizontalValues.Distributed : Return -4117
@@ -808,8 +806,8 @@ Namespace Microsoft.Office.Interop.Excel
 
         Function ToH(v As Integer) As XLAlignmentHorizontalValues
             Select Case v
-                Case -4108 : Return XLAlignmentHorizontalValues.Center
-                Case -4131 : Return XLAlignmentHorizontalValues.Left
+                Case XlHAlign.xlHAlignCenter : Return XLAlignmentHorizontalValues.Center
+                Case XlHAlign.xlHAlignLeft : Return XLAlignmentHorizontalValues.Left
                 Case -4152 : Return XLAlignmentHorizontalValues.Right
                 Case -4130 : Return XLAlignmentHorizontalValues.Justify
                 Case -4117 : Return XLAlignmentHorizontalValues.Distributed
@@ -821,7 +819,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         Function FromV(v As XLAlignmentVerticalValues) As Integer
             Select Case v
-                Case XLAlignmentVerticalValues.Center : Return -4108
+                Case XLAlignmentVerticalValues.Center : Return XlVAlign.xlVAlignCenter
                 Case XLAlignmentVerticalValues.Top : Return -4160
                 Case XLAlignmentVerticalValues.Justify : Return -4130
                 Case XLAlignmentVerticalValues.Distributed : Return -4117
@@ -831,7 +829,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         Function ToV(v As Integer) As XLAlignmentVerticalValues
             Select Case v
-                Case -4108 : Return XLAlignmentVerticalValues.Center
+                Case XlVAlign.xlVAlignCenter : Return XLAlignmentVerticalValues.Center
                 Case -4160 : Return XLAlignmentVerticalValues.Top
                 Case -4130 : Return XLAlignmentVerticalValues.Justify
                 Case -4117 : Return XLAlignmentVerticalValues.Distributed

@@ -266,27 +266,27 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Class Name
         Private ReadOnly mBook As Workbook
-        Private ReadOnly mName As IXLDefinedName
+        Private ReadOnly mDefinedName As IXLDefinedName
 
         Friend Sub New(book As Workbook, dn As IXLDefinedName)
-            mBook = book : mName = dn
+            mBook = book : mDefinedName = dn
         End Sub
 
         Public ReadOnly Property Name As String
             Get
-                Return mName.Name
+                Return mDefinedName.Name
             End Get
         End Property
 
         Public ReadOnly Property RefersTo As String
             Get
-                Return "=" & mName.RefersTo
+                Return "=" & mDefinedName.RefersTo
             End Get
         End Property
 
         Public ReadOnly Property RefersToRange As Range
             Get
-                Return Range.FromRanges(mBook, mName.Ranges)
+                Return Range.FromRanges(mBook, mDefinedName.Ranges)
             End Get
         End Property
     End Class

@@ -25,11 +25,11 @@ Module Program
             Next
             Return
         End If
-        Dim b = WebApplication.CreateBuilder(args)
-        b.Services.AddSoapCore()
-        b.Services.AddHttpContextAccessor()
-        b.Services.AddSingleton(Of WebService)()
-        Dim app = b.Build()
+        Dim builder = WebApplication.CreateBuilder(args)
+        builder.Services.AddSoapCore()
+        builder.Services.AddHttpContextAccessor()
+        builder.Services.AddSingleton(Of WebService)()
+        Dim app = builder.Build()
         CType(app, IApplicationBuilder).UseSoapEndpoint(Of WebService)(
             Sub(o As SoapCoreOptions)
                 o.Path = "/WebService.asmx"
@@ -72,20 +72,20 @@ INSERT OR IGNORE INTO Opt VALUES('#RQ',@1);", String.Join(",", Codes), New Date(
 
 #Region "SQLite"
     Function Run(c As SqliteConnection, sql As String, ParamArray a() As Object) As List(Of Object())
-        Using k = c.CreateCommand()
-            k.CommandText = sql
+        Using cmd = c.CreateCommand()
+            cmd.CommandText = sql
             For i = 0 To a.Length - 1
-                k.Parameters.AddWithValue("@" & i, If(a(i), ""))
+                cmd.Parameters.AddWithValue("@" & i, If(a(i), ""))
             Next
             Dim r As New List(Of Object())
-            Using d = k.ExecuteReader()
+            Using reader = cmd.ExecuteReader()
                 Do
-                    While d.Read()
-                        Dim o(d.FieldCount - 1) As Object
-                        d.GetValues(o)
-                        r.Add(o)
+                    While reader.Read()
+                        Dim values(reader.FieldCount - 1) As Object
+                        reader.GetValues(values)
+                        r.Add(values)
                     End While
-                Loop While d.NextResult()
+                Loop While reader.NextResult()
             End Using
             Return r
         End Using
@@ -296,8 +296,8 @@ INSERT OR IGNORE INTO Opt VALUES('#RQ',@1);", String.Join(",", Codes), New Date(
         For Each k In Q("SELECT B FROM Tpl")
             Try
                 Using z As New ZipArchive(New MemoryStream(CType(k(0), Byte())))
-                    Dim x = New StreamReader(z.GetEntry("xl/workbook.xml").Open()).ReadToEnd()
-                    For Each mt As Match In Regex.Matches(x, "<(\w+:)?sheet\s[^>]*?\bname=""([^""]*)""")
+                    Dim workbookXml = New StreamReader(z.GetEntry("xl/workbook.xml").Open()).ReadToEnd()
+                    For Each mt As Match In Regex.Matches(workbookXml, "<(\w+:)?sheet\s[^>]*?\bname=""([^""]*)""")
                         r.Add(Net.WebUtility.HtmlDecode(mt.Groups(2).Value))
                     Next
                 End Using
