@@ -93,8 +93,6 @@ Partial Public Class Ribbon1
                     ' sent for A1.
                     NewSheet.Range(NtoA(1, 1)).Value2 = mSheetName '第一行是大标题
 
-
-
                     ' Column A of the new sheet mirrors the start column of the source row by row.
                     ' Rows line up only while the source used range starts at row 1.
                     For p_num = 1 To aSheet.UsedRange.Rows.Count

@@ -471,8 +471,8 @@ Partial Public Class Ribbon1
         If IsCurBook() = False Then
             Exit Sub
         End If
-        Dim frmNewPeriod As New Form2
-        If frmNewPeriod.ShowDialog <> DialogResult.OK Then
+        Dim frmArchive As New Form2
+        If frmArchive.ShowDialog <> DialogResult.OK Then
             Exit Sub
         End If
         '清空前期数据

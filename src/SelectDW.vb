@@ -46,13 +46,13 @@ Public Class SelectDW
                 TreeView1.BeginUpdate()
                 TreeView1.Nodes.Clear()
                 Dim ssID, ssName, ssN As String
-                For Each record As String In records
-                    If record <> "" Then
+                For Each dwRecord As String In records
+                    If dwRecord <> "" Then
                         ' Each backtick-separated record is "parentKey,text"; the node key is the
                         ' text before its first hyphen.
-                        ssID = record.Split(",")(0)
-                        ssName = record.Split(",")(1)
-                        ssN = record.Split(",")(1).Split("-")(0)
+                        ssID = dwRecord.Split(",")(0)
+                        ssName = dwRecord.Split(",")(1)
+                        ssN = dwRecord.Split(",")(1).Split("-")(0)
                         ' Parents are found by key anywhere in the tree, so a parent record must
                         ' come before its children; otherwise the child becomes a root.
                         tnn = TreeView1.Nodes.Find(ssID, True)
@@ -67,8 +67,8 @@ Public Class SelectDW
                 If TreeView1.Nodes.Count > 0 Then
                     TreeView1.TopNode = TreeView1.Nodes(0)
                 End If
-                ' Marks the current unit's node; currentUnitNodes is kept so AfterSelect can restore its normal
-                ' icon.
+                ' Marks the current unit's node; currentUnitNodes is kept so AfterSelect can restore
+                ' its normal icon.
                 currentUnitNodes = TreeView1.Nodes.Find(mDW, True)
                 If currentUnitNodes.Length > 0 Then
                     currentUnitNodes(0).ImageIndex = 1
