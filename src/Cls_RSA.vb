@@ -195,13 +195,10 @@ Public Class Cls_RSA
             rsa.FromXmlString(System.Text.Encoding.Default.GetString(Convert.FromBase64String(prikey)))
 
             '对字符串KEY进行Hash运算        
-            Dim K As Object
-            K = "SHA1"
-            Dim SignData As Byte() = rsa.SignData(DataToSign, K)
+            Dim SignData As Byte() = rsa.SignData(DataToSign, "SHA1")
 
             '对签名值进行Base64编码        
-            Dim Sign As String = System.Convert.ToBase64String(SignData)
-            Return Sign
+            Return System.Convert.ToBase64String(SignData)
         End Using
     End Function
 
@@ -212,11 +209,8 @@ Public Class Cls_RSA
         Dim DataToVerify As Byte() = System.Text.Encoding.UTF8.GetBytes(KEY)
         Using rsa As New RSACryptoServiceProvider()
             rsa.FromXmlString(System.Text.Encoding.Default.GetString(Convert.FromBase64String(pubkey)))
-            Dim K As Object
-            K = "SHA1"
-            Dim SignDate As Byte() = Convert.FromBase64String(sign)
-            Dim result As Boolean = rsa.VerifyData(DataToVerify, K, SignDate)
-            Return result
+            Dim SignData As Byte() = Convert.FromBase64String(sign)
+            Return rsa.VerifyData(DataToVerify, "SHA1", SignData)
         End Using
     End Function
 
