@@ -4,6 +4,7 @@ Imports Microsoft.Office.Interop.Excel
 Public Class QX
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         UserPower = GetPower(UserID)
+        Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Dispose()
     End Sub
     Private Sub QX_Load(sender As Object, e As EventArgs) Handles Me.Load

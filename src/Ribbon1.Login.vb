@@ -110,6 +110,7 @@ Partial Public Class Ribbon1
             UpdatePanelInformation()
             Record("选择单位", mDWName)
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub ToggleButton2_Click(ByVal sender As System.Object, ByVal e As RibbonControlEventArgs) Handles ToggleButton2.Click

@@ -138,6 +138,7 @@ Partial Public Class Ribbon1
     Private Sub Button72_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Button72.Click
         Dim frm As New UserLoginStatus
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub Button73_Click(ByVal sender As System.Object, ByVal e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles Button73.Click

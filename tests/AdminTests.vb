@@ -212,7 +212,7 @@ Public Class AdminTests
     Public Sub RightsSetForAUserAreSavedOnTheServer()
         Session.Open()
         Unit("12", "91C00", "91C总部")
-        Dim id = NewUser("91C权限")
+        Dim id = NewUser("91C权限"), closed = DialogResult.None
         Drive(Of QX)("权限设置", Sub(f)
                                      f.ToolStripComboBox1.SelectedItem = id & "-91C权限"
                                      f.ToolStripMenuItem1.PerformClick()
@@ -220,7 +220,9 @@ Public Class AdminTests
                                      f.TreeView1.Nodes.Find("91C00", True)(0).Checked = True
                                      f.ToolStripButton4.PerformClick()
                                      f.ToolStripButton1.PerformClick()
+                                     closed = f.DialogResult
                                  End Sub)
+        Assert.Equal(DialogResult.OK, closed)
         Assert.Equal({"用户91C权限权限保存完毕！"}, Messages)
         Dim p = DecompressString(GetWebData.GetPower(id, YYYY)).Split("`"c)
         Assert.Contains("1001", p(0).Split(","c))

@@ -157,12 +157,15 @@ Public Class DataTests
         Arrange()
         Keep(Unit, "321")
         Use("", "")
+        Dim dialog As SelectDW = Nothing
         Answer(Of SelectDW)(Sub(f)
+                                dialog = f
                                 f.TextBox1.Text = Unit
                                 f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find(Unit, True).Single()
                                 f.Button1.PerformClick()
                             End Sub)
         Click("单位")
+        Assert.True(dialog.IsDisposed)
         Assert.Equal(Unit, mDW)
         Assert.Equal(UnitName, mDWName)
         Assert.Equal("321", Cell("B3"))

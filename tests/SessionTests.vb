@@ -222,14 +222,16 @@ Public Class SessionTests
         ArrangeLimitedUser()
         ' The limited user logged in from another machine with an older build.
         GetWebData.LogIn(Limited, "限权员", "PC-B", "10.0.0.2", "20230101", Cls_RSA.RSAEncrypt(pub_key, Limited & ",123456"))
-        Dim rows As New List(Of String)
+        Dim rows As New List(Of String), dialog As UserLoginStatus = Nothing
         Answer(Of UserLoginStatus)(Sub(f)
+                                       dialog = f
                                        For Each r As DataGridViewRow In f.DataGridView1.Rows
                                            rows.Add(r.Cells(0).Value & "," & r.Cells(2).Value & "," & r.Cells(3).Value)
                                        Next
                                        f.Button2.PerformClick()
                                    End Sub)
         Click("用户登录状态")
+        Assert.True(dialog.IsDisposed)
         Assert.Empty(Messages)
         Assert.Contains("000," & hostName & ",20240408", rows)
         Assert.Contains(Limited & ",PC-B,20230101[非最新版]", rows)
